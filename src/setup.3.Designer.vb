@@ -1,0 +1,4 @@
+Partial Class setup
+    Inherits System.Windows.Forms.Form
+
+End Class
