@@ -701,7 +701,7 @@ Public Class GeminiCore
     ''' </summary>
     ''' <param name="catStr">pass a string into the function</param>
     ''' <returns>this function returns a string from TCP</returns>
-    Public Async Function writeTCP(catStr As String, read As Boolean, readSuffix As String) As Task(Of String)
+    Public Async Function writeTCP(catStr As String, Optional read As Boolean = False, Optional readSuffix As String = "") As Task(Of String)
         If tcpClient Is Nothing Then
             geminiAlive = False
             Main1.appLogger.writeDebug("Gemini: writeTCP: set geminiAlive to false, tcpClient nothing", DebugLevel.Level_2)

@@ -1,5 +1,11 @@
 Imports System.IO
 Public Class Logger
+    ' The codes writeToConsole knows: 0 plain, 1 green, 2 red, 3 dark yellow.
+    Public Enum LogLevels
+        ButtonPress = 3
+        Errors = 2
+    End Enum
+
     Private debugAbort As Boolean = False
 
     Private debugFile As String = ""
@@ -32,7 +38,7 @@ Public Class Logger
     ''' <summary>
     ''' code only picks the console colour. The file line looks the same for every code.
     ''' </summary>
-    Public Sub writeDebug(ByVal txt As String, ByVal code As Int16)
+    Public Sub writeDebug(ByVal txt As String, Optional ByVal code As Int16 = 0)
 
         Try
             If debugAbort Then Return
@@ -106,3 +112,20 @@ Public Class Logger
     End Sub
 
 End Class
+
+Public Enum DebugLevel
+    Level_0 = 0
+    Level_1 = 1
+    Level_2 = 2
+End Enum
+
+Public Enum LogLevel
+    Debug = 0
+    Info = 1
+    [Error] = 2
+End Enum
+
+Public Enum severityvalue
+    debug = 0
+    err = 2
+End Enum

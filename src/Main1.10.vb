@@ -198,7 +198,27 @@ Partial Public Class Main1
 
     End Sub
 
-    Private Async Sub ToolStripMenuItemReInit_Click(sender As Object, e As EventArgs)
+    ''' <summary>
+    ''' Closes every link as the user would, so that ResetVariables and initApp start afresh.
+    ''' </summary>
+    Public Async Function CloseAllConnections() As Task
+        StopAllTimers()
+        If TCI IsNot Nothing Then
+            TCI.connectionClosedByUser = True
+            TCI.closeConnection()
+        End If
+        If tcpcat IsNot Nothing Then
+            tcpcat.connectionClosedByUser = True
+            tcpcat.closeConnection()
+        End If
+        StopOmniRig()
+        ' The listening socket must go, or a Re-Init can't bind the port again.
+        If RUDPClient IsNot Nothing Then RUDPClient.Close()
+        Gemini.connectionClosedByUser = True
+        Await Gemini.closeConnection()
+    End Function
+
+    Private Async Sub ToolStripMenuItemReInit_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItemReInit.Click
 
         ' The close is awaited first so that ResetVariables and initApp never run while the old
         ' connections are still open.

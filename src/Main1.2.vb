@@ -47,6 +47,16 @@ Partial Public Class Main1
 
     ' Logfile
     Public Shared appLogger As Logger
+    Public debugfile As String
+    Public debugconsole As Boolean
+
+    ' state
+    Public usedTCIDevice, previousGeminiState, geminiModel, firmware, currentStateAmp, GeminiAntenna As String
+    Public TCPIPTimerSeconds, Timer1Seconds, TimerTCIAliveSeconds, GeminiTimerSeconds As Integer
+    Public useFahrenheit, disableUpdatesCheck, audioPAplayed, antconfirm, tempautostart, miniView, UseOmniRig As Boolean
+    Public pwrfactor As Long
+    Public highSWRLevel, powerlevel, peakhold As Double
+    Public extCmdBufferTime As DateTime
 
     ' Controls
     Friend WithEvents TimerUDPAlive As System.Windows.Forms.Timer

@@ -55,4 +55,14 @@ Partial Class Main1
     Friend WithEvents LblMode As Label
     Friend WithEvents pbAlarmGeminiOn As PictureBox
     Friend WithEvents pbAlarmRadioOn As PictureBox
+    Friend WithEvents pbLevelMeterDim As PictureBox
+    Friend WithEvents pbDonate As PictureBox
+    Friend WithEvents lblCallsign As Label
+    Friend WithEvents ToolStripMenuItemReInit As ToolStripMenuItem
+    Friend WithEvents TempToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MiniToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents TimerUDPSendLED As Timer
+    Friend WithEvents TimerUDPSendState As Timer
+    Friend WithEvents TCIListenerWatchDog As Timer
+    Friend WithEvents Timer1 As Timer
 End Class

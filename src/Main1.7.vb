@@ -28,6 +28,10 @@ Partial Public Class Main1
         End Try
     End Function
 
+    Private Function CreateOmniRigEngine() As Object
+        Return CreateObject("OmniRig.OmniRigX")
+    End Function
+
     Private Async Function CreateOmniRigEngineAsync(timeout As Integer) As Task(Of Object)
         Dim cts As New CancellationTokenSource()
         Dim cToken As CancellationToken = cts.Token

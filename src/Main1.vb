@@ -11,18 +11,18 @@ Imports System.Reflection
 Partial Public Class Main1
     Inherits System.Windows.Forms.Form
 
-    Dim TCI As New TCICore()
-    Dim Gemini As New GeminiCore()
+    Public TCI As New TCICore()
+    Public Gemini As New GeminiCore()
 
     Private WithEvents tcpcat As New tcpcat
 
-    Dim diagActive As Boolean = False
-    Dim TCICommState As Boolean = False
-    Dim OmniRigCommState As Boolean = False
-    Dim TCPIPCommState As Boolean = False
-    Dim UDPCommState As Boolean = False
+    Public diagActive As Boolean = False
+    Public TCICommState As Boolean = False
+    Public OmniRigCommState As Boolean = False
+    Public TCPIPCommState As Boolean = False
+    Public UDPCommState As Boolean = False
     Dim GeminiCommState As Boolean = False
-    Dim InitLevelMeterFinished As Boolean = False
+    Public InitLevelMeterFinished As Boolean = False
     Dim RadioCommState As Boolean = False
 
     Dim allowSavePos As Boolean = False
