@@ -339,7 +339,7 @@ Partial Public Class Main1
         End Try
     End Sub
 
-    Private Sub Button9_Click(sender As Object, e As EventArgs)
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles btnRun.Click
         Try
             If debug = True Then appLogger.writeDebug("Main1: Button 'Run' clicked")
             switchStandby("run")

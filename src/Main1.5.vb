@@ -183,7 +183,7 @@ Partial Public Class Main1
         End Try
     End Sub
 
-    Private Sub pbAlarmRadioOff_Click(sender As Object, e As EventArgs)
+    Private Sub pbAlarmRadioOff_Click(sender As Object, e As EventArgs) Handles pbAlarmRadioOff.Click
         Try
             SaveSetting(appname, "General", "AudioRadioLost", "True")
             pbAlarmRadioOff.Visible = False
@@ -206,7 +206,7 @@ Partial Public Class Main1
         End Try
     End Sub
 
-    Private Sub pbAlarmGeminiOff_Click(sender As Object, e As EventArgs)
+    Private Sub pbAlarmGeminiOff_Click(sender As Object, e As EventArgs) Handles pbAlarmGeminiOff.Click
         Try
             SaveSetting(appname, "General", "AudioPALost", "True")
             pbAlarmGeminiOff.Visible = False
@@ -217,7 +217,7 @@ Partial Public Class Main1
         End Try
     End Sub
 
-    Private Sub LblTXPeak_Click(sender As Object, e As EventArgs)
+    Private Sub LblTXPeak_Click(sender As Object, e As EventArgs) Handles LblTXPeak.Click
         Try
             LblPeakHold.Visible = True
             LblTXPeak.Visible = False
@@ -259,15 +259,15 @@ Partial Public Class Main1
         End Try
     End Sub
 
-    Private Sub btnRun_BackColorChanged(sender As Object, e As EventArgs)
+    Private Sub btnRun_BackColorChanged(sender As Object, e As EventArgs) Handles btnRun.BackColorChanged
         mini.btnRun.BackColor = btnRun.BackColor
     End Sub
 
-    Private Sub btnRun_EnabledChanged(sender As Object, e As EventArgs)
+    Private Sub btnRun_EnabledChanged(sender As Object, e As EventArgs) Handles btnRun.EnabledChanged
         mini.btnRun.Enabled = btnRun.Enabled
     End Sub
 
-    Private Sub btnRun_ForeColorChanged(sender As Object, e As EventArgs)
+    Private Sub btnRun_ForeColorChanged(sender As Object, e As EventArgs) Handles btnRun.ForeColorChanged
         mini.btnRun.ForeColor = btnRun.ForeColor
     End Sub
 
@@ -442,7 +442,7 @@ Partial Public Class Main1
         If mini100Enabled Then mini100.LblState.Text = lblGeminiState.Text
     End Sub
 
-    Private Sub PictureBox1_Click(sender As Object, e As EventArgs)
+    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles pbStateRun.Click
         Try
             ' The icons swap only after switchStandby returns. If it throws, the icons keep the
             ' old state and the error is logged.
@@ -454,7 +454,7 @@ Partial Public Class Main1
         End Try
     End Sub
 
-    Private Sub pbStateStandby_Click(sender As Object, e As EventArgs)
+    Private Sub pbStateStandby_Click(sender As Object, e As EventArgs) Handles pbStateStandby.Click
         Try
             ' Same order as standby: the icons change only if the switch to run succeeds.
             switchStandby("run")

@@ -163,8 +163,7 @@ Partial Public Class Main1
 
             MenuStrip1.Renderer = New helper.MyRenderer()
 
-            ' initApp sets disableUpdatesCheck only after this check, so here it still holds its
-            ' value from before the settings were read.
+            disableUpdatesCheck = (GetSetting(appname, "General", "DisableCheckUpdates", "") = "1")
             If Not disableUpdatesCheck Then
                 'check version -------------
                 appLogger.writeDebug("Main1: calling checkVersion", 0)
@@ -641,6 +640,37 @@ Partial Public Class Main1
         End Try
     End Sub
 
+
+    ''' <summary>
+    ''' Starts the radio link that commType names, the UDP state sender and the windows chosen for
+    ''' startup, enables the menus, then connects the amplifier.
+    ''' </summary>
+    Private Sub TimerConnectDelay_Tick(sender As Object, e As EventArgs) Handles TimerConnectDelay.Tick
+        TimerConnectDelay.Stop()
+        ' The links' connect calls run on while their listeners live, so they are not awaited.
+        Select Case commType
+            Case "TCI"
+                connectToTCI()
+            Case "OmniRig"
+                StartOmniRig()
+            Case "UDP"
+                startUDPListener()
+            Case "TCPIPCat"
+                connectToTCPIPCat()
+        End Select
+        If UDPSendActive Then TimerUDPSendState.Start()
+        If tempautostart Then ShowTemp()
+        If GetSetting(appname, "General", "MiniStartup", "") = "True" Then MiniToolStripMenuItem_Click(Me, EventArgs.Empty)
+        For Each item As ToolStripItem In MenuStrip1.Items
+            item.Enabled = True
+        Next
+        TimerDelayedGeminiConnect.Start()
+    End Sub
+
+    Private Async Sub TimerDelayedGeminiConnect_Tick(sender As Object, e As EventArgs) Handles TimerDelayedGeminiConnect.Tick
+        TimerDelayedGeminiConnect.Stop()
+        Await Gemini.OpenConnection()
+    End Sub
 
     Private Sub Panel1_Paint(sender As Object, e As PaintEventArgs) Handles Panel1.Paint
         ' Integer division places the line at the centre column. For example, a width of 101 gives

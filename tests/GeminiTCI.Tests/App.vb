@@ -38,7 +38,7 @@ Public Class App
 
     Public Shared ReadOnly Property Exe As String
         Get
-            Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GeminiTCI.exe")
+            Return Path.Combine(Path.GetDirectoryName(GetType(StandIn).Assembly.Location), "GeminiTCI.exe")
         End Get
     End Property
 

@@ -1,0 +1,148 @@
+Imports System.Drawing
+Imports System.Windows.Forms
+Imports GeminiTCI
+
+<Collection("app")>
+Public Class AmplifierTests
+    Implements IDisposable
+
+    Private ReadOnly amp As New StandIn("gemini")
+
+    ''' <summary>
+    ''' Re-inits the program with the amplifier at the stand-in (and the extra settings) and waits
+    ''' for the log-on.
+    ''' </summary>
+    Private Sub Connect(ParamArray extra As String())
+        ReInit({"Radio", "Type", "None", "Amplifier", "GeminiAddress", "127.0.0.1", "Amplifier", "GeminiPort", CStr(amp.Port)}.Concat(extra).ToArray())
+        Assert.True(WaitFor(Function() M.Gemini.geminiAlive AndAlso M.lblGeminiState.Text = "Standby" AndAlso M.lblGeminiConnection.Text = "CONNECTED" AndAlso M.btnRun.Enabled AndAlso M.InitLevelMeterFinished), "no log-on")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        amp.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Picks a band as the user does: the select button opens the dropdown, then an entry.
+    ''' </summary>
+    Private Sub PickBand(band As String)
+        [Do](Sub() M.btnBandSelect.PerformClick())
+        [Do](Sub() M.cbBandSelect.SelectedItem = band)
+    End Sub
+
+    <Fact>
+    Public Sub ShowsTheStatusOfTheAmplifier()
+        Connect()
+        Assert.True(amp.WaitLine("1234"))
+        For Each line In {"STATE=OPERATE", "PTT=TX", "POWER=350W600", "VSWR=1.5", "TEMPERATURE=63", "CURRENT=12", "ANTENNA=B"}
+            amp.Send(line)
+        Next
+        Assert.True(WaitFor(Function() M.lblGeminiState.Text = "Transmit" AndAlso M.lblCurrent.Text = "12" AndAlso M.lblAntenna.Text = "B" AndAlso M.LblTemp.ForeColor = Color.Yellow))
+        [Do](Sub()
+                 Assert.Equal("14MHz", M.lblBandGemini.Text)
+                 Assert.Equal("600 W", M.LblPeakHold.Text)
+                 Assert.Equal(144, M.pbLevelmeter.Width)
+                 Assert.Equal("1.5", M.LblSWR.Text)
+                 Assert.Equal("63.0° C", M.LblTemp.Text)
+                 Assert.True(M.pbTemp1.Visible)
+                 Assert.Equal("LOW", M.lblPower.Text)
+             End Sub)
+        amp.Send("TEMPERATURE=66")
+        Assert.True(WaitFor(Function() M.LblTemp.ForeColor = Color.Orange AndAlso M.pbTemp2.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub ButtonsAndBandDropdownSendTheirCommands()
+        Connect()
+        [Do](Sub() M.btnRun.PerformClick())
+        Assert.True(amp.WaitLine("R1"))
+        Assert.True(WaitFor(Function() M.lblGeminiState.Text = "Receive" AndAlso M.btnStandby.Enabled))
+        [Do](Sub() M.btnPWRHigh.PerformClick())
+        Assert.True(amp.WaitLine("PH"))
+        Assert.True(WaitFor(Function() M.lblPower.Text = "HIGH" AndAlso M.btnPWRMedi.Enabled))
+        [Do](Sub() M.btnPWRMedi.PerformClick())
+        Assert.True(amp.WaitLine("PM"))
+        [Do](Sub() M.btnAntC.PerformClick())
+        Assert.True(amp.WaitLine("B14MHz,C"))
+        PickBand("7MHz")
+        Assert.True(amp.WaitLine("B7MHz"))
+        Assert.True(WaitFor(Function() M.lblBandGemini.Text = "7MHz" AndAlso M.btnStandby.Enabled))
+        [Do](Sub() M.btnStandby.PerformClick())
+        Assert.True(amp.WaitLine("R0"))
+        Assert.True(WaitFor(Function() M.lblGeminiState.Text = "Standby" AndAlso M.btnPWRmin.Enabled))
+        [Do](Sub() M.btnPWRmin.PerformClick())
+        Assert.True(amp.WaitLine("PL"))
+    End Sub
+
+    <Fact>
+    Public Sub AntennaSwitchAsksFirstWhenConfirmIsOn()
+        Connect("General", "AntConfirm", "1")
+        Post(Sub() M.btnAntB.PerformClick())
+        Assert.Contains("antenna 'B'", Answer(DialogResult.No))
+        Post(Sub() M.btnAntB.PerformClick())
+        Answer(DialogResult.Yes)
+        Assert.True(amp.WaitLine("B14MHz,B"))
+        Assert.Equal(1, amp.Received().Where(Function(l) l.StartsWith("B14MHz,")).Count())
+    End Sub
+
+    <Fact>
+    Public Sub ABandChangeAppliesTheBandsStoredPowerAndState()
+        Connect("Amplifier", "PWR-40", "HIGH", "Amplifier", "State-40", "Receive")
+        PickBand("7MHz")
+        Assert.True(amp.WaitLine("B7MHz"))
+        Assert.True(amp.WaitLine("R1"))
+        Assert.True(amp.WaitLine("PH"))
+    End Sub
+
+    <Fact>
+    Public Sub ATripShowsItsOverlayAndAClickClearsIt()
+        Connect()
+        amp.Send("TRIP=SWR")
+        Assert.True(WaitFor(Function() M.lblTrip.Visible AndAlso M.lblTrip.Text.StartsWith("Trip: SWR")))
+        [Do](Sub() Click(M.lblTrip))
+        Assert.True(amp.WaitLine("T"))
+        Assert.True(WaitFor(Function() Not M.lblTrip.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub TheLinkDropsWithTheAmplifierAndComesBack()
+        Connect()
+        amp.Stop()
+        Assert.True(WaitFor(Function() Not M.Gemini.geminiAlive AndAlso M.lblGeminiConnection.Text = "RECONNECTING"))
+        amp.Start()
+        Assert.True(amp.WaitLine("1234"))
+        Assert.True(WaitFor(Function() M.Gemini.geminiAlive AndAlso M.lblGeminiConnection.Text = "CONNECTED"))
+    End Sub
+
+    <Fact>
+    Public Sub ThePAIconClosesAndOpensTheLink()
+        Connect()
+        [Do](Sub() Click(M.pbGemConnected))
+        Assert.True(WaitFor(Function() Not M.Gemini.geminiAlive AndAlso M.lblGeminiConnection.Text = "NOT CONNECTED" AndAlso M.pbGemDisconnected.Visible))
+        amp.Clear()
+        Threading.Thread.Sleep(2500)
+        Assert.DoesNotContain("1234", amp.Received())
+        [Do](Sub() Click(M.pbGemDisconnected))
+        Assert.True(amp.WaitLine("1234"))
+        Assert.True(WaitFor(Function() M.Gemini.geminiAlive AndAlso M.lblGeminiConnection.Text = "CONNECTED"))
+    End Sub
+
+    <Fact>
+    Public Sub ReInitClosesAllLinksAndStartsAgain()
+        Connect()
+        Dim before As GeminiCore = Run(Function() M.Gemini)
+        amp.Clear()
+        [Do](Sub() M.ToolStripMenuItemReInit.PerformClick())
+        Assert.True(amp.WaitLine("1234"))
+        Assert.True(WaitFor(Function() M.Gemini IsNot before AndAlso M.Gemini.geminiAlive))
+        Assert.False(before.geminiAlive)
+    End Sub
+
+    <Fact>
+    Public Sub AWordThatIsNoCommandOpensTheHelpWindow()
+        Connect()
+        [Do](Sub() M.processArguments("standby"))
+        Assert.True(WaitFor(Function() GeminiTCI.My.MyProject.Forms.help.Visible))
+        [Do](Sub() GeminiTCI.My.MyProject.Forms.help.Close())
+    End Sub
+
+End Class
