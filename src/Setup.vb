@@ -5,7 +5,7 @@ Partial Public Class setup
     ''' Defaults are written first and restoreSavedValues then overwrites them, so any control it
     ''' does not restore keeps the default set here.
     ''' </summary>
-    Private Sub setup_Load(sender As Object, e As EventArgs)
+    Private Sub setup_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             CenterToParent()
 

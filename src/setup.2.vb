@@ -191,14 +191,14 @@ Partial Public Class setup
 
 
             ' MultiGemini Settings TCI
-            tbTCIIP.Text = TCIaddress
-            tbTCIPort.Text = TCIport
+            If TCIaddress <> "" Then tbTCIIP.Text = TCIaddress
+            If TCIport <> "" Then tbTCIPort.Text = TCIport
             tbTCIIPDev2.Text = TCIaddressDev2
             tbTCIPortDev2.Text = TCIportDev2
             tbTCIIPDev3.Text = TCIaddressDev3
             tbTCIPortDev3.Text = TCIportDev3
-            ' Unlike the TCI fields above, which are always overwritten even with "", these keep
-            ' their designer text when nothing is stored.
+            ' Like the TCI address and port above, these keep their default text when nothing is
+            ' stored.
             If UDPIP <> "" Then tbUDPIP.Text = UDPIP
             If UDPPort <> "" Then tbUDPPort.Text = UDPPort
             ' Radio number 1 is used when none is stored.
@@ -272,11 +272,16 @@ Partial Public Class setup
             If Mini100 = "True" Then cbMini100.Checked = True
             If AntConfirm = "1" Then cbAntConfirm.Checked = True
 
-            ' Neither size is checked for empty, so both must already be stored. CInt("") throws,
-            ' and on a fresh profile the restore stops here, leaving fonts, power and state
-            ' presets, the update flag, UDP output and temperature controls untouched.
-            numMiniHeight.Value = CInt(MiniHeight)
-            numMiniWidth.Value = CInt(MiniWidth)
+            If MiniHeight = "" Or MiniHeight = "0" Then
+                numMiniHeight.Value = 127
+            Else
+                numMiniHeight.Value = CInt(MiniHeight)
+            End If
+            If MiniWidth = "" Or MiniWidth = "0" Then
+                numMiniWidth.Value = 180
+            Else
+                numMiniWidth.Value = CInt(MiniWidth)
+            End If
             ' "0" counts as unset, as does empty, and falls back to size 15.
             If FreqFontSize = "" Or FreqFontSize = "0" Then
                 numFreqFontSize.Value = 15

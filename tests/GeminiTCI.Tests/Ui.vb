@@ -128,7 +128,7 @@ Public Module Ui
                  M.initApp()
                  done = True
              End Sub)
-        Assert.True(WaitFor(Function() done), "Re-Init did not finish")
+        Assert.True(WaitFor(Function() done AndAlso Not M.TimerConnectDelay.Enabled), "Re-Init did not finish")
     End Sub
 
     ''' <summary>
