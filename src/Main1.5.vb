@@ -139,7 +139,7 @@ Partial Public Class Main1
                 TCI.sendTci("vfo:0,0;")
                 TCI.sendTci("vfo:0,1;")
                 TCI.sendTci("vfo:1,0;")
-                TCI.sendTci("vfo:0,1;")
+                TCI.sendTci("vfo:1,1;")
             End If
         Catch ex As Exception
             appLogger.writeDebug("Main1: TimerTCIQuery - EXCEPTION: " & ex.Message, 2)

@@ -1,5 +1,6 @@
 ' Stand-ins for the devices and host programs GeminiTCI talks to, one per verb:
 '   gemini <port>        the Gemini amplifier (TCP, ../shared/gemini-protocol.md)
+'   tci <port> [device]  the TCI server of an SDR program (websocket)
 ' Each prints every line it receives and takes new conditions as lines on standard input.
 Imports System.Net
 Imports System.Net.Sockets
@@ -21,7 +22,7 @@ Module Program
 
     Function Main(args As String()) As Integer
         If args.Length < 2 Then
-            Console.Error.WriteLine("usage: Stubs.exe gemini <port>")
+            Console.Error.WriteLine("usage: Stubs.exe gemini <port> | tci <port> [device]")
             Return 2
         End If
         Dim port As Integer = CInt(args(1))
@@ -30,6 +31,10 @@ Module Program
                 Dim amp As New GeminiAmp()
                 Listen(port, AddressOf amp.Serve)
                 ReadInput(AddressOf amp.Condition)
+            Case "tci"
+                Dim server As New TciServer(If(args.Length > 2, args(2), "StandIn"))
+                Listen(port, AddressOf server.Serve)
+                ReadInput(AddressOf server.Condition)
             Case Else
                 Console.Error.WriteLine("unknown stand-in: " & args(0))
                 Return 2
