@@ -1,6 +1,7 @@
 ' Stand-ins for the devices and host programs GeminiTCI talks to, one per verb:
 '   gemini <port>        the Gemini amplifier (TCP, ../shared/gemini-protocol.md)
 '   tci <port> [device]  the TCI server of an SDR program (websocket)
+'   cat <port> [name]    a radio on a TCP CAT port (ZZ commands)
 ' Each prints every line it receives and takes new conditions as lines on standard input.
 Imports System.Net
 Imports System.Net.Sockets
@@ -22,7 +23,7 @@ Module Program
 
     Function Main(args As String()) As Integer
         If args.Length < 2 Then
-            Console.Error.WriteLine("usage: Stubs.exe gemini <port> | tci <port> [device]")
+            Console.Error.WriteLine("usage: Stubs.exe gemini <port> | tci <port> [device] | cat <port> [name]")
             Return 2
         End If
         Dim port As Integer = CInt(args(1))
@@ -35,6 +36,10 @@ Module Program
                 Dim server As New TciServer(If(args.Length > 2, args(2), "StandIn"))
                 Listen(port, AddressOf server.Serve)
                 ReadInput(AddressOf server.Condition)
+            Case "cat"
+                Dim radio As New CatRadio(If(args.Length > 2, args(2), ""))
+                Listen(port, AddressOf radio.Serve)
+                ReadInput(AddressOf radio.Condition)
             Case Else
                 Console.Error.WriteLine("unknown stand-in: " & args(0))
                 Return 2
