@@ -483,7 +483,7 @@ Partial Public Class Main1
         Me.ShowInTaskbar = False
     End Sub
 
-    Private Sub TimerUDPAlive_Tick(sender As Object, e As EventArgs)
+    Private Sub TimerUDPAlive_Tick(sender As Object, e As EventArgs) Handles TimerUDPAlive.Tick
         Try
             'this timer checks if udp is alive or not
             If debug And UDPTimerSeconds = 0 Then appLogger.writeDebug("Main1: TimerUDPAlive: started")
@@ -618,7 +618,7 @@ Partial Public Class Main1
     End Sub
 
 
-    Private Sub TimerUDPSendLED_Tick(sender As Object, e As EventArgs)
+    Private Sub TimerUDPSendLED_Tick(sender As Object, e As EventArgs) Handles TimerUDPSendLED.Tick
         'used to flash the UDP-Send indicator
 
         If LblUDPLed.BackColor = Color.LimeGreen Then
@@ -628,7 +628,7 @@ Partial Public Class Main1
         End If
     End Sub
 
-    Private Sub lblUDPOutput_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub lblUDPOutput_MouseEnter(sender As Object, e As EventArgs) Handles lblUDPOutput.MouseEnter
         If UDPSendActive Then
             lblUDPOutput.Text = UDPIPSend.ToString & ":" & UDPPortSend
             ' The 45-pixel shift makes room for the longer address text, and MouseLeave undoes it.
@@ -638,7 +638,7 @@ Partial Public Class Main1
         End If
     End Sub
 
-    Private Sub lblUDPOutput_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub lblUDPOutput_MouseLeave(sender As Object, e As EventArgs) Handles lblUDPOutput.MouseLeave
         If UDPSendActive Then
             lblUDPOutput.Text = "UDP-Out"
             lblUDPOutput.Left = lblUDPOutput.Left + 45

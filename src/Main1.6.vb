@@ -111,7 +111,7 @@ Partial Public Class Main1
     ''' status. The payload has two boolean keys, for example radio_connected True with pa_connected
     ''' False.
     ''' </summary>
-    Private Sub TimerUDPSendState_Tick(sender As Object, e As EventArgs)
+    Private Sub TimerUDPSendState_Tick(sender As Object, e As EventArgs) Handles TimerUDPSendState.Tick
         Dim radioState As New Dictionary(Of String, Object) From {
             {"radio_connected", RadioCommState},
             {"pa_connected", GeminiCommState}
@@ -119,7 +119,7 @@ Partial Public Class Main1
         UDPSend.sendTxt(getJSON.ConvertStringToJson(radioState))
     End Sub
 
-    Private Sub cbSelectUDPRadio_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cbSelectUDPRadio_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbSelectUDPRadio.SelectedIndexChanged
         ' Outside UDP mode a change in the combo box is ignored and UDPRadioNr keeps its old
         ' value.
         If commType = "UDP" Then

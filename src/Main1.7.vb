@@ -110,11 +110,7 @@ Partial Public Class Main1
 
             ' save screen last location
             SavePosition(Me, appname)
-            ' Set before closeConnection is awaited, so the close is already flagged as
-            ' user-initiated while it runs.
-            Gemini.connectionClosedByUser = True
-            Await Gemini.closeConnection()
-
+            ' Sent before the first Await, which the closing program may not live to return from.
             If UDPSendActive Then
                 Dim json As String = getJSON.ConvertStringToJson(New Dictionary(Of String, Object) From {
                     {"radio_connected", False}, {"pa_connected", False}
@@ -125,6 +121,11 @@ Partial Public Class Main1
 
             ' Hide the tray icon so it does not stay after the process exits.
             trayhelper.tray.Visible = False
+
+            ' Set before closeConnection is awaited, so the close is already flagged as
+            ' user-initiated while it runs.
+            Gemini.connectionClosedByUser = True
+            Await Gemini.closeConnection()
         Catch
         End Try
     End Sub
