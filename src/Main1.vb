@@ -684,7 +684,7 @@ Partial Public Class Main1
         e.Graphics.DrawLine(pen1, x, y1, x, y2)
     End Sub
 
-    Private Sub OmniRigEngine_StatusChange(ByVal RigNumber As Long)
+    Private Sub OmniRigEngine_StatusChange(ByVal RigNumber As Long) Handles OmniRigEngine.StatusChange
         Try
             ' Status changes from other rig numbers are ignored. Invoke runs ShowRigStatus on the
             ' form's thread and waits until it finishes.
@@ -700,7 +700,7 @@ Partial Public Class Main1
     End Sub
 
 
-    Private Sub OmniRigEngine_ParamsChange(ByVal RigNumber As Long, ByVal Params As Long)
+    Private Sub OmniRigEngine_ParamsChange(ByVal RigNumber As Long, ByVal Params As Long) Handles OmniRigEngine.ParamsChange
         Try
 
             ' The Params value is not used. Every parameter change for our rig redraws everything
