@@ -396,7 +396,7 @@ Partial Public Class Main1
         mini.lblRadioConn.BackColor = LblConnState.ForeColor
     End Sub
 
-    Private Sub MiniToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub MiniToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MiniToolStripMenuItem.Click
         Try
             ' The main form hides only when the setting is exactly "True". When mini100 is enabled
             ' it is shown in place of the mini window.
@@ -613,7 +613,7 @@ Partial Public Class Main1
         ShowTemp()
     End Sub
 
-    Private Sub TempToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub TempToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TempToolStripMenuItem.Click
         ShowTemp()
     End Sub
 

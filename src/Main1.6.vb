@@ -94,7 +94,7 @@ Partial Public Class Main1
         Panel1.Invalidate()
     End Sub
 
-    Private Sub pbDonate_Click(sender As Object, e As EventArgs)
+    Private Sub pbDonate_Click(sender As Object, e As EventArgs) Handles pbDonate.Click
         Dim donateUrl As String = "https://www.paypal.com/donate/?business=DONATION_ACCOUNT_ID&no_recurring=0&item_name=Gemini-Multi-Control&currency_code=EUR"
         Try
             ' Shell execute hands the URL to Windows, which opens it in the default browser

@@ -231,7 +231,7 @@ Partial Public Class Main1
                 appLogger.SetDebug(debug)
             End If
 
-            ReadINIForDebug()
+            If debug Then ReadINIForDebug()
             CheckDonationKey()
 
             geminiModel = GetSetting(appname, "Amplifier", "GeminiModel")

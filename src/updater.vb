@@ -27,7 +27,7 @@ Public Class updater
     Public Async Function CheckVersionAsync() As Task
         Try
             Dim localVersion As String = Application.ProductVersion
-            Const versionFileUrl As String = "https://www.radiotools.example/wordp/wp-content/uploads/gmc-version.txt"
+            Dim versionFileUrl As String = GetSetting("GeminiMultiControl", "General", "UpdateUrl", "https://www.radiotools.example/wordp/wp-content/uploads/gmc-version.txt")
             Dim remoteVersion As String
 
             Using httpClient As New HttpClient()

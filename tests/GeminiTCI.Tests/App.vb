@@ -1,4 +1,6 @@
 Imports System.Diagnostics
+Imports System.Net
+Imports System.Text
 Imports System.Threading
 
 ''' <summary>
@@ -77,7 +79,42 @@ Public Class App
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
             If proc IsNot Nothing AndAlso Not proc.HasExited Then proc.Kill()
+            proc?.WaitForExit(10000)
         Catch
         End Try
+    End Sub
+End Class
+
+''' <summary>
+''' Serves the version file the update check reads, on this machine.
+''' </summary>
+Public Class VersionServer
+    Implements IDisposable
+    Public ReadOnly Url As String
+    Public Requests As Integer
+    Private ReadOnly listener As New HttpListener
+
+    Public Sub New(version As String)
+        Dim port As Integer = StandIn.FreePort()
+        Url = "http://127.0.0.1:" & port & "/gmc-version.txt"
+        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
+        listener.Start()
+        Dim serve As New Threading.Thread(Sub()
+                                              Try
+                                                  Do
+                                                      Dim ctx = listener.GetContext()
+                                                      Requests += 1
+                                                      Dim body As Byte() = Encoding.ASCII.GetBytes(version)
+                                                      ctx.Response.OutputStream.Write(body, 0, body.Length)
+                                                      ctx.Response.Close()
+                                                  Loop
+                                              Catch
+                                              End Try
+                                          End Sub) With {.IsBackground = True}
+        serve.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        listener.Close()
     End Sub
 End Class

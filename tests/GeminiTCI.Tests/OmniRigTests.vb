@@ -64,7 +64,7 @@ Public Class OmniRigTests
         Assert.True(WaitFor(Function() M.OmniRigCommState))
         [Do](Sub() Click(M.pbRadioConnected))
         Assert.True(Run(Function() CType(M.OmniRigEngine, OmniRig.OmniRigX).DialogVisible))
-        [Do](Sub() M.GetType().GetMethod("LblRadioInterface_MouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(M, {M.LblRadioInterface, EventArgs.Empty}))
+        [Do](Sub() Raise(M, "LblRadioInterface_MouseEnter", M.LblRadioInterface, EventArgs.Empty))
         Assert.True(WaitFor(Function() M.LblRadioConnInfo.Text = "IC-7300 - On-line"))
     End Sub
 

@@ -28,4 +28,23 @@ Public Class StartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheUpdateCheckRunsAtStartUnlessItIsSwitchedOff()
+        Using server As New VersionServer("1.0.0")
+            Using off As New App("Radio", "Type", "None", "General", "UpdateUrl", server.Url)
+                off.Start()
+                Assert.True(off.WaitLog("Main1: starting connect delay timer"))
+                Threading.Thread.Sleep(1000)
+                Assert.Equal(0, server.Requests)
+            End Using
+            ' One instance at a time: a second start hands its argument to the first.
+            Using checking As New App("Radio", "Type", "None", "General", "UpdateUrl", server.Url)
+                checking.Seed("General", "DisableCheckUpdates", "")
+                checking.Start()
+                Assert.True(checking.WaitLog("Main1: calling checkVersion"))
+                Assert.True(Until(Function() server.Requests = 1))
+            End Using
+        End Using
+    End Sub
+
 End Class

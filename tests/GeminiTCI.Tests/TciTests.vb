@@ -98,7 +98,7 @@ Public Class TciTests
             Assert.True(WaitFor(Function() M.LblRadioname.Text = "Dev2" AndAlso M.usedTCIDevice = "TCI2"))
             [Do](Sub() M.processArguments("/switchtci"))
             Assert.True(WaitFor(Function() M.LblRadioname.Text = "Dev3" AndAlso M.TCICommState))
-            [Do](Sub() M.GetType().GetMethod("LblRadioInterface_MouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(M, {M.LblRadioInterface, EventArgs.Empty}))
+            [Do](Sub() Raise(M, "LblRadioInterface_MouseEnter", M.LblRadioInterface, EventArgs.Empty))
             Assert.True(WaitFor(Function() M.LblRadioConnInfo.Visible AndAlso M.LblRadioConnInfo.Text = "127.0.0.1:" & dev3.Port))
             [Do](Sub() M.processArguments("/switchtci2"))
             Assert.True(WaitFor(Function() M.LblRadioname.Text = "Dev2" AndAlso M.usedTCIDevice = "TCI2"))

@@ -63,10 +63,10 @@ Public Class TcpCatTests
     <Fact>
     Public Sub TheRadioIconsCloseAndOpenTheLinkAndHoverShowsTheAddress()
         Connect("FLEX-6600")
-        [Do](Sub() M.GetType().GetMethod("LblRadioInterface_MouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(M, {M.LblRadioInterface, EventArgs.Empty}))
-        Assert.True(WaitFor(Function() M.LblRadioConnInfo.Text = "127.0.0.1:" & cat.Port AndAlso M.LblRadioConnInfo.ForeColor = Color.LimeGreen))
+        [Do](Sub() Raise(M, "LblRadioInterface_MouseEnter", M.LblRadioInterface, EventArgs.Empty))
+        Assert.True(WaitFor(Function() M.LblRadioConnInfo.Text = "127.0.0.1:" & cat.Port AndAlso M.LblRadioConnInfo.ForeColor = Color.LimeGreen), "hover")
         [Do](Sub() Click(M.pbRadioConnected))
-        Assert.True(WaitFor(Function() Not M.TCPIPCommState AndAlso M.LblConnState.Text = "NOT CONNECTED" AndAlso M.LblFreqFromRadio.Text = "0"))
+        Assert.True(WaitFor(Function() Not M.TCPIPCommState AndAlso M.LblConnState.Text = "NOT CONNECTED" AndAlso M.pbRadioDisconnected.Visible), "not closed")
         cat.Clear()
         Threading.Thread.Sleep(1000)
         cat.Clear()

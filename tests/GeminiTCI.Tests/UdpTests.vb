@@ -113,9 +113,9 @@ Public Class UdpTests
             Dim got = Receive(listener, 2.5)
             Assert.Contains(got, Function(d) d.Contains("""band"":""14MHz""") AndAlso d.Contains("""state"":""Standby"""))
             Assert.Contains(got, Function(d) d = "{""radio_connected"":false,""pa_connected"":true}")
-            [Do](Sub() M.GetType().GetMethod("lblUDPOutput_MouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(M, {M.lblUDPOutput, EventArgs.Empty}))
+            [Do](Sub() Raise(M, "lblUDPOutput_MouseEnter", M.lblUDPOutput, EventArgs.Empty))
             Assert.Equal("127.0.0.1:" & port, Run(Function() M.lblUDPOutput.Text))
-            [Do](Sub() M.GetType().GetMethod("lblUDPOutput_MouseLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(M, {M.lblUDPOutput, EventArgs.Empty}))
+            [Do](Sub() Raise(M, "lblUDPOutput_MouseLeave", M.lblUDPOutput, EventArgs.Empty))
             Assert.Equal("UDP-Out", Run(Function() M.lblUDPOutput.Text))
         End Using
     End Sub

@@ -91,12 +91,29 @@ Public Module Ui
         c.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' Raises one of a form's private event handlers, as its control would (mouse, hover).
+    ''' </summary>
+    Public Sub Raise(target As Object, handler As String, sender As Object, e As EventArgs)
+        target.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {sender, e})
+    End Sub
+
+    ''' <summary>
+    ''' Waits until the condition holds (checked on the UI thread).
+    ''' </summary>
     Public Function WaitFor(cond As Func(Of Boolean), Optional seconds As Double = 15) As Boolean
-        Dim until As Date = Now.AddSeconds(seconds)
+        Return Until(Function() Run(cond), seconds)
+    End Function
+
+    ''' <summary>
+    ''' Waits until the condition holds (checked on this thread).
+    ''' </summary>
+    Public Function Until(cond As Func(Of Boolean), Optional seconds As Double = 15) As Boolean
+        Dim deadline As Date = Now.AddSeconds(seconds)
         Do
-            If Run(cond) Then Return True
+            If cond() Then Return True
             Thread.Sleep(50)
-        Loop While Now < until
+        Loop While Now < deadline
         Return False
     End Function
 
@@ -116,11 +133,14 @@ Public Module Ui
         While Not NoMessageBox()
             Answer(DialogResult.Cancel)
         End While
-        ClearSettings()
-        SaveSetting(AppName, "General", "DisableCheckUpdates", "1")
-        For i = 0 To settings.Length - 1 Step 3
-            SaveSetting(AppName, settings(i), settings(i + 1), settings(i + 2))
-        Next
+        ' On the UI thread, where the program writes its own settings too.
+        [Do](Sub()
+                 ClearSettings()
+                 SaveSetting(AppName, "General", "DisableCheckUpdates", "1")
+                 For i = 0 To settings.Length - 1 Step 3
+                     SaveSetting(AppName, settings(i), settings(i + 1), settings(i + 2))
+                 Next
+             End Sub)
         Dim done As Boolean = False
         Post(Async Sub()
                  Await M.CloseAllConnections()
