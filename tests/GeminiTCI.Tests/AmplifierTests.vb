@@ -8,15 +8,6 @@ Public Class AmplifierTests
 
     Private ReadOnly amp As New StandIn("gemini")
 
-    ''' <summary>
-    ''' Re-inits the program with the amplifier at the stand-in (and the extra settings) and waits
-    ''' for the log-on.
-    ''' </summary>
-    Private Sub Connect(ParamArray extra As String())
-        ReInit({"Radio", "Type", "None", "Amplifier", "GeminiAddress", "127.0.0.1", "Amplifier", "GeminiPort", CStr(amp.Port)}.Concat(extra).ToArray())
-        Assert.True(WaitFor(Function() M.Gemini.geminiAlive AndAlso M.lblGeminiState.Text = "Standby" AndAlso M.lblGeminiConnection.Text = "CONNECTED" AndAlso M.btnRun.Enabled AndAlso M.InitLevelMeterFinished), "no log-on")
-    End Sub
-
     Public Sub Dispose() Implements IDisposable.Dispose
         amp.Dispose()
     End Sub
@@ -31,7 +22,7 @@ Public Class AmplifierTests
 
     <Fact>
     Public Sub ShowsTheStatusOfTheAmplifier()
-        Connect()
+        Connect(amp)
         Assert.True(amp.WaitLine("1234"))
         For Each line In {"STATE=OPERATE", "PTT=TX", "POWER=350W600", "VSWR=1.5", "TEMPERATURE=63", "CURRENT=12", "ANTENNA=B"}
             amp.Send(line)
@@ -44,15 +35,23 @@ Public Class AmplifierTests
                  Assert.Equal("1.5", M.LblSWR.Text)
                  Assert.Equal("63.0° C", M.LblTemp.Text)
                  Assert.True(M.pbTemp1.Visible)
+                 Assert.Equal("(Peak: 63°)", M.LblPeakTemp.Text)
                  Assert.Equal("LOW", M.lblPower.Text)
+                 ' From x=136 at SWR 1.0 to the meter's right edge at 3.0: a quarter of the way at 1.5.
+                 Assert.Equal(136 + CInt((M.pbSWRMeter.Right - M.pbSWRindicator.Width - 136) / 4), M.pbSWRindicator.Left)
+                 Assert.Equal(Color.FromArgb(64, 64, 64), M.BackColor)
              End Sub)
+        ' The peak marker and its watts sit at the bar's end until TimerPeakHold puts them back.
+        Assert.True(WaitFor(Function() M.pbPeakHold.Left = M.pbLevelmeter.Left + 144 AndAlso M.LblPeakPower.Visible AndAlso M.LblPeakPower.Text = "600"))
         amp.Send("TEMPERATURE=66")
-        Assert.True(WaitFor(Function() M.LblTemp.ForeColor = Color.Orange AndAlso M.pbTemp2.Visible))
+        amp.Send("VSWR=3.5")
+        Assert.True(WaitFor(Function() M.LblTemp.ForeColor = Color.Orange AndAlso M.pbTemp2.Visible AndAlso M.pbSWRindicator.Right = M.pbSWRMeter.Right))
+        Assert.True(WaitFor(Function() M.BackColor = Color.Red))
     End Sub
 
     <Fact>
     Public Sub ButtonsAndBandDropdownSendTheirCommands()
-        Connect()
+        Connect(amp)
         [Do](Sub() M.btnRun.PerformClick())
         Assert.True(amp.WaitLine("R1"))
         Assert.True(WaitFor(Function() M.lblGeminiState.Text = "Receive" AndAlso M.btnStandby.Enabled))
@@ -68,14 +67,33 @@ Public Class AmplifierTests
         Assert.True(WaitFor(Function() M.lblBandGemini.Text = "7MHz" AndAlso M.btnStandby.Enabled))
         [Do](Sub() M.btnStandby.PerformClick())
         Assert.True(amp.WaitLine("R0"))
+        amp.Clear()
+        [Do](Sub() Click(M.pbStateStandby))
+        Assert.True(amp.WaitLine("R1"))
+        [Do](Sub() Click(M.pbStateRun))
+        Assert.True(amp.WaitLine("R0"))
         Assert.True(WaitFor(Function() M.lblGeminiState.Text = "Standby" AndAlso M.btnPWRmin.Enabled))
         [Do](Sub() M.btnPWRmin.PerformClick())
         Assert.True(amp.WaitLine("PL"))
     End Sub
 
     <Fact>
+    Public Sub AfterTransmitTheLastPeakShowsUntilClicked()
+        Connect(amp, "General", "ShowLastPeak", "True")
+        amp.Send("STATE=OPERATE")
+        Assert.True(WaitFor(Function() M.lblGeminiState.Text = "Receive"))
+        amp.Send("POWER=350W600")
+        amp.Send("PTT=TX")
+        Assert.True(WaitFor(Function() M.lblGeminiState.Text = "Transmit" AndAlso M.LblPeakHold.Text = "600 W"))
+        amp.Send("PTT=RX")
+        Assert.True(WaitFor(Function() M.LblTXPeak.Visible AndAlso M.LblTXPeak.Text = "Last peak:" & vbLf & "600 W" AndAlso Not M.LblPeakHold.Visible))
+        [Do](Sub() Click(M.LblTXPeak))
+        Assert.True(Run(Function() M.LblPeakHold.Visible AndAlso Not M.LblTXPeak.Visible))
+    End Sub
+
+    <Fact>
     Public Sub AntennaSwitchAsksFirstWhenConfirmIsOn()
-        Connect("General", "AntConfirm", "1")
+        Connect(amp, "General", "AntConfirm", "1")
         Post(Sub() M.btnAntB.PerformClick())
         Assert.Contains("antenna 'B'", Answer(DialogResult.No))
         Post(Sub() M.btnAntB.PerformClick())
@@ -86,7 +104,7 @@ Public Class AmplifierTests
 
     <Fact>
     Public Sub ABandChangeAppliesTheBandsStoredPowerAndState()
-        Connect("Amplifier", "PWR-40", "HIGH", "Amplifier", "State-40", "Receive")
+        Connect(amp, "Amplifier", "PWR-40", "HIGH", "Amplifier", "State-40", "Receive")
         PickBand("7MHz")
         Assert.True(amp.WaitLine("B7MHz"))
         Assert.True(amp.WaitLine("R1"))
@@ -95,7 +113,7 @@ Public Class AmplifierTests
 
     <Fact>
     Public Sub ATripShowsItsOverlayAndAClickClearsIt()
-        Connect()
+        Connect(amp)
         amp.Send("TRIP=SWR")
         Assert.True(WaitFor(Function() M.lblTrip.Visible AndAlso M.lblTrip.Text.StartsWith("Trip: SWR")))
         [Do](Sub() Click(M.lblTrip))
@@ -105,7 +123,7 @@ Public Class AmplifierTests
 
     <Fact>
     Public Sub TheLinkDropsWithTheAmplifierAndComesBack()
-        Connect()
+        Connect(amp)
         amp.Stop()
         Assert.True(WaitFor(Function() Not M.Gemini.geminiAlive AndAlso M.lblGeminiConnection.Text = "RECONNECTING"))
         amp.Start()
@@ -115,7 +133,7 @@ Public Class AmplifierTests
 
     <Fact>
     Public Sub ThePAIconClosesAndOpensTheLink()
-        Connect()
+        Connect(amp)
         [Do](Sub() Click(M.pbGemConnected))
         Assert.True(WaitFor(Function() Not M.Gemini.geminiAlive AndAlso M.lblGeminiConnection.Text = "NOT CONNECTED" AndAlso M.pbGemDisconnected.Visible))
         amp.Clear()
@@ -128,7 +146,7 @@ Public Class AmplifierTests
 
     <Fact>
     Public Sub ReInitClosesAllLinksAndStartsAgain()
-        Connect()
+        Connect(amp)
         Dim before As GeminiCore = Run(Function() M.Gemini)
         amp.Clear()
         [Do](Sub() M.ToolStripMenuItemReInit.PerformClick())
@@ -139,7 +157,7 @@ Public Class AmplifierTests
 
     <Fact>
     Public Sub AWordThatIsNoCommandOpensTheHelpWindow()
-        Connect()
+        Connect(amp)
         [Do](Sub() M.processArguments("standby"))
         Assert.True(WaitFor(Function() GeminiTCI.My.MyProject.Forms.help.Visible))
         [Do](Sub() GeminiTCI.My.MyProject.Forms.help.Close())

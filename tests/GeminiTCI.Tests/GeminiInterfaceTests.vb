@@ -8,7 +8,7 @@ Public Class GeminiInterfaceTests
 
     Public Sub New()
         ' No amplifier, so the program parses nothing while these run.
-        ReInit("Radio", "Type", "None", "Amplifier", "GeminiAddress", "127.0.0.1", "Amplifier", "GeminiPort", CStr(StandIn.FreePort()))
+        NoAmplifier()
     End Sub
 
     Private Function Parse(fields As String) As GeminiInterface.geminiData

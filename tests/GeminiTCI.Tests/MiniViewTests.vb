@@ -20,11 +20,6 @@ Public Class MiniViewTests
         End Get
     End Property
 
-    Private Sub Connect(ParamArray extra As String())
-        ReInit({"Radio", "Type", "None", "Amplifier", "GeminiAddress", "127.0.0.1", "Amplifier", "GeminiPort", CStr(amp.Port)}.Concat(extra).ToArray())
-        Assert.True(WaitFor(Function() M.Gemini.geminiAlive AndAlso M.lblGeminiState.Text = "Standby" AndAlso M.btnRun.Enabled), "no log-on")
-    End Sub
-
     Public Sub Dispose() Implements IDisposable.Dispose
         [Do](Sub()
                  ' Closing the mini view would close the program when MiniExitApp is on.
@@ -41,7 +36,7 @@ Public Class MiniViewTests
 
     <Fact>
     Public Sub TheMiniViewMirrorsTheMainWindowAndItsControlsAct()
-        Connect("General", "MiniHideMain", "True")
+        Connect(amp, "General", "MiniHideMain", "True")
         [Do](Sub() M.MiniToolStripMenuItem.PerformClick())
         Assert.True(WaitFor(Function() Mini.Visible AndAlso Not M.Visible))
         [Do](Sub()
@@ -77,7 +72,7 @@ Public Class MiniViewTests
 
     <Fact>
     Public Sub MiniStartupOpensTheMiniViewAndItsExitButtonSwitchesToFullViewOnARightClick()
-        Connect("General", "MiniStartup", "True", "General", "MiniExitApp", "True")
+        Connect(amp, "General", "MiniStartup", "True", "General", "MiniExitApp", "True")
         Assert.True(WaitFor(Function() Mini.Visible AndAlso Mini.pbExit.Visible AndAlso Not Mini.pbSwitchFullView.Visible))
         [Do](Sub() Raise(Mini, "pbExit_MouseDown", Mini.pbExit, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)))
         Assert.True(WaitFor(Function() M.Visible AndAlso Not Mini.Visible))
@@ -85,7 +80,7 @@ Public Class MiniViewTests
 
     <Fact>
     Public Sub Mini100MirrorsTheAmplifierAndTheLeds()
-        Connect("General", "Mini100", "True")
+        Connect(amp, "General", "Mini100", "True")
         [Do](Sub() M.MiniToolStripMenuItem.PerformClick())
         Assert.True(WaitFor(Function() Mini100.Visible))
         For Each line In {"STATE=OPERATE", "PTT=TX", "POWER=350W600", "VSWR=1.5", "TEMPERATURE=41", "ANTENNA=B", "TRIP=SWR"}

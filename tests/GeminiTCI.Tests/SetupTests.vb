@@ -72,7 +72,7 @@ Public Class SetupTests
 
     <Fact>
     Public Sub EachLinkChoiceEnablesOnlyItsGroup()
-        ReInit("Radio", "Type", "None", "Amplifier", "GeminiAddress", "127.0.0.1", "Amplifier", "GeminiPort", CStr(StandIn.FreePort()))
+        NoAmplifier()
         OpenSetup()
         [Do](Sub()
                  Dim groups = {S.gbTCI, S.gbOmniRig, S.gbTCPCat, S.gbUDP}
@@ -98,7 +98,7 @@ Public Class SetupTests
 
     <Fact>
     Public Sub SaveRefusesWhatIsMissingOrInvalidAndNothingReInits()
-        ReInit("Radio", "Type", "None", "Amplifier", "GeminiAddress", "127.0.0.1", "Amplifier", "GeminiPort", CStr(StandIn.FreePort()))
+        NoAmplifier()
         OpenSetup()
         Dim gemini As GeminiCore = Run(Function() M.Gemini)
         Dim cases As New Dictionary(Of String, Action) From {
@@ -142,7 +142,7 @@ Public Class SetupTests
 
     <Fact>
     Public Sub AValidSaveStoresTheSettingsAndReInitsTheMainWindow()
-        ReInit("Radio", "Type", "None", "Amplifier", "GeminiAddress", "127.0.0.1", "Amplifier", "GeminiPort", CStr(StandIn.FreePort()))
+        NoAmplifier()
         Using amp As New StandIn("gemini")
             OpenSetup()
             [Do](Sub()
@@ -170,7 +170,7 @@ Public Class SetupTests
 
     <Fact>
     Public Sub TheFirstSwitchToOmniRigShowsTheNoticeWhoseButtonReInits()
-        ReInit("Radio", "Type", "None", "Amplifier", "GeminiAddress", "127.0.0.1", "Amplifier", "GeminiPort", CStr(StandIn.FreePort()))
+        NoAmplifier()
         OpenSetup()
         [Do](Sub()
                  ValidNone(StandIn.FreePort())
@@ -202,7 +202,7 @@ Public Class SetupTests
 
     <Fact>
     Public Sub DefaultButtonsAndPickersFillTheirFields()
-        ReInit("Radio", "Type", "None", "Amplifier", "GeminiAddress", "127.0.0.1", "Amplifier", "GeminiPort", CStr(StandIn.FreePort()))
+        NoAmplifier()
         OpenSetup()
         [Do](Sub()
                  S.numTempMed.Value = 50

@@ -152,6 +152,23 @@ Public Module Ui
     End Sub
 
     ''' <summary>
+    ''' Re-inits with no radio link and the amplifier's address at a port nothing listens on.
+    ''' </summary>
+    Public Sub NoAmplifier()
+        ReInit("Radio", "Type", "None", "Amplifier", "GeminiAddress", "127.0.0.1", "Amplifier", "GeminiPort", CStr(StandIn.FreePort()))
+    End Sub
+
+    ''' <summary>
+    ''' Re-inits with no radio link and the amplifier at the stand-in (and the extra settings), and
+    ''' waits for the log-on and the amplifier's first state.
+    ''' </summary>
+    Public Sub Connect(amp As StandIn, ParamArray extra As String())
+        ReInit({"Radio", "Type", "None", "Amplifier", "GeminiAddress", "127.0.0.1", "Amplifier", "GeminiPort", CStr(amp.Port)}.Concat(extra).ToArray())
+        Assert.True(WaitFor(Function() M.Gemini.geminiAlive AndAlso M.lblGeminiState.Text = "Standby" AndAlso M.lblGeminiConnection.Text = "CONNECTED" AndAlso
+                                M.btnRun.Enabled AndAlso M.InitLevelMeterFinished), "no log-on")
+    End Sub
+
+    ''' <summary>
     ''' The open message box (Mono's MessageBoxForm), or Nothing; only on the UI thread.
     ''' </summary>
     Private Function MessageBoxForm() As Form

@@ -10,11 +10,6 @@ Public Class WindowTests
 
     Private ReadOnly amp As New StandIn("gemini")
 
-    Private Sub Connect(ParamArray extra As String())
-        ReInit({"Radio", "Type", "None", "Amplifier", "GeminiAddress", "127.0.0.1", "Amplifier", "GeminiPort", CStr(amp.Port)}.Concat(extra).ToArray())
-        Assert.True(WaitFor(Function() M.Gemini.geminiAlive AndAlso M.lblGeminiState.Text = "Standby" AndAlso M.btnRun.Enabled), "no log-on")
-    End Sub
-
     Private ReadOnly Property Forms As Object
         Get
             Return GeminiTCI.My.MyProject.Forms
@@ -34,7 +29,7 @@ Public Class WindowTests
 
     <Fact>
     Public Sub TempHistoryGathersTheTemperatureColoursItAndKeepsItsSwitches()
-        Connect("Amplifier", "TempAutostart", "1", "Amplifier", "TempHistoryMinutes", "30", "Amplifier", "TempWarnHigh", "60", "Amplifier", "TempWarnMed", "50")
+        Connect(amp, "Amplifier", "TempAutostart", "1", "Amplifier", "TempHistoryMinutes", "30", "Amplifier", "TempWarnHigh", "60", "Amplifier", "TempWarnMed", "50")
         Dim t As temp = Nothing
         Assert.True(WaitFor(Function()
                                 t = GeminiTCI.My.MyProject.Forms.temp
@@ -62,7 +57,7 @@ Public Class WindowTests
     <Fact>
     Public Sub DiagnosticsShowFirmwareRadioAndTheAmplifiersFields()
         Dim port As Integer = StandIn.FreePort()
-        Connect("UDPOut", "Enabled", "1", "UDPOut", "IP", "127.0.0.1", "UDPOut", "Port", CStr(port))
+        Connect(amp, "UDPOut", "Enabled", "1", "UDPOut", "IP", "127.0.0.1", "UDPOut", "Port", CStr(port))
         [Do](Sub() M.DiagToolStripMenuItem.PerformClick())
         Dim d As diag = Nothing
         Assert.True(WaitFor(Function()
@@ -82,7 +77,7 @@ Public Class WindowTests
 
     <Fact>
     Public Sub TheTrayIconShowsTheMainWindowAndOpensTheTrayMenu()
-        Connect()
+        Connect(amp)
         [Do](Sub()
                  M.Hide()
                  Raise(GeminiTCI.My.MyProject.Forms.trayhelper, "tray_MouseClick", Nothing, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
@@ -113,7 +108,7 @@ Public Class WindowTests
 
     <Fact>
     Public Sub AboutShowsNameAndVersionChecksForUpdatesAndRefusesEveryCode()
-        Connect()
+        Connect(amp)
         [Do](Sub() M.AboutToolStripMenuItem.PerformClick())
         Dim a As about = Run(Function() GeminiTCI.My.MyProject.Forms.about)
         Assert.True(WaitFor(Function() a.Visible AndAlso a.Label1.Text = Application.ProductName AndAlso a.Label2.Text = Application.ProductVersion))
@@ -150,7 +145,7 @@ Public Class WindowTests
 
     <Fact>
     Public Sub OnTopPositionsAlarmSwitchesAndDebugModeAreKept()
-        Connect()
+        Connect(amp)
         [Do](Sub()
                  M.AlwaysOnTopToolStripMenuItem.PerformClick()
                  Assert.True(M.TopMost AndAlso GeminiTCI.My.MyProject.Forms.setup.TopMost AndAlso GeminiTCI.My.MyProject.Forms.diag.TopMost)
@@ -175,14 +170,14 @@ Public Class WindowTests
              End Sub)
         Dim logDir As String = Path.Combine(Path.GetTempPath(), "gmc-log-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(logDir)
-        Connect("General", "AudioRadioLost", "True", "General", "Debug", "1", "General", "DebugPath", logDir)
+        Connect(amp, "General", "AudioRadioLost", "True", "General", "Debug", "1", "General", "DebugPath", logDir)
         [Do](Sub()
                  Assert.True(M.AlarmRadio AndAlso M.pbAlarmRadioOn.Visible AndAlso Not M.AlarmGemini)
                  Assert.Equal("Gemini Multi Control   D E B U G   M O D E", M.Text)
              End Sub)
         Assert.Contains("Setting GeminiAddress: 127.0.0.1", File.ReadAllText(Directory.GetFiles(logDir).Single()))
         [Do](Sub() M.Text = "Gemini Multi Control")
-        Connect()
+        Connect(amp)
         Assert.Equal("Gemini Multi Control", Run(Function() M.Text))
     End Sub
 
