@@ -203,14 +203,10 @@ Partial Public Class Main1
     ''' </summary>
     Public Async Function CloseAllConnections() As Task
         StopAllTimers()
-        If TCI IsNot Nothing Then
-            TCI.connectionClosedByUser = True
-            TCI.closeConnection()
-        End If
-        If tcpcat IsNot Nothing Then
-            tcpcat.connectionClosedByUser = True
-            tcpcat.closeConnection()
-        End If
+        TCI.connectionClosedByUser = True
+        TCI.closeConnection()
+        tcpcat.connectionClosedByUser = True
+        tcpcat.closeConnection()
         StopOmniRig()
         ' The listening socket must go, or a Re-Init can't bind the port again.
         If RUDPClient IsNot Nothing Then RUDPClient.Close()
