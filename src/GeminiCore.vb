@@ -151,8 +151,9 @@ Public Class GeminiCore
             Dim connectTask = tcpClient.ConnectAsync(ip, port)
             Dim timeoutTask = Task.Delay(timeoutMSec)
             Dim completedTask = Await Task.WhenAny(connectTask, timeoutTask)
-            If completedTask Is timeoutTask Then
-                Main1.appLogger.writeDebug("Gemini: connect: TIMEOUT", DebugLevel.Level_2)
+            ' A refused or failed connect ends the attempt the same way as the timeout.
+            If completedTask Is timeoutTask OrElse Not tcpClient.Connected Then
+                Main1.appLogger.writeDebug("Gemini: connect: TIMEOUT or not connected", DebugLevel.Level_2)
                 SafeCloseTcpClient()
                 ' The pending connect task is not awaited or cancelled. Its client has already
                 ' been closed above.
@@ -160,12 +161,11 @@ Public Class GeminiCore
                 ' This second wait makes a timed-out attempt take about twice timeoutMSec before
                 ' the reconnect timer is armed.
                 Await Task.Delay(timeoutMSec)
-                If Not Main1.TimerGeminiReconnect.Enabled Then Main1.TimerGeminiReconnect.Start()
+                If Not Main1.TimerGeminiReconnect.Enabled And connectionClosedByUser = False Then Main1.TimerGeminiReconnect.Start()
                 Main1.appLogger.writeDebug("Gemini: connect: Timeout. Starting TimerGeminiReconnect and exit.", DebugLevel.Level_2)
                 Exit Function
             End If
-            ' IsConnectionSuccessful is only informational here. Login proceeds either way and
-            ' decides success.
+            ' IsConnectionSuccessful is only informational here; login decides success.
             If tcpClient.Connected Then
                 IsConnectionSuccessful = True
                 Main1.appLogger.writeDebug("Gemini: connect: tcpclient connected", DebugLevel.Level_1)
@@ -181,6 +181,8 @@ Public Class GeminiCore
                 Exit Function
             End If
             Main1.appLogger.writeDebug("Gemini: connect: login OK", DebugLevel.Level_1)
+            ' The radio's band that arrived before the log-on.
+            If Main1.RadioBand <> "" Then Main1.switchBand(Main1.RadioBand)
             'clear buffer & cancel any not executed tasks
             If Main1.extCmdBuffer <> "" Then
                 Try
@@ -377,7 +379,7 @@ Public Class GeminiCore
                     If connectionClosedByUser = False Then
                         If Main1.previousGeminiState = "1" Then Main1.drawGeminiConnIcons(False, "RECONNECTING", True) Else Main1.drawGeminiConnIcons(False, "CONNECTING", True)
                     End If
-                    If Main1.TimerGeminiReconnect.Enabled = False Then
+                    If Main1.TimerGeminiReconnect.Enabled = False And connectionClosedByUser = False Then
                         Main1.TimerGeminiReconnect.Start()
                     End If
                     Exit Function
@@ -568,7 +570,7 @@ Public Class GeminiCore
                     If connectionClosedByUser = False Then
                         If Main1.previousGeminiState = "1" Then Main1.drawGeminiConnIcons(False, "RECONNECTING", True) Else Main1.drawGeminiConnIcons(False, "CONNECTING", True)
                     End If
-                    If Main1.TimerGeminiReconnect.Enabled = False Then
+                    If Main1.TimerGeminiReconnect.Enabled = False And connectionClosedByUser = False Then
                         Main1.TimerGeminiReconnect.Start()
                     End If
                     Exit Function
@@ -640,7 +642,7 @@ Public Class GeminiCore
             If connectionClosedByUser = False Then
                 If Main1.previousGeminiState = "1" Then Main1.drawGeminiConnIcons(False, "RECONNECTING", True) Else Main1.drawGeminiConnIcons(False, "CONNECTING", True)
             End If
-            If Main1.TimerGeminiReconnect.Enabled = False Then Main1.TimerGeminiReconnect.Start()
+            If Main1.TimerGeminiReconnect.Enabled = False And connectionClosedByUser = False Then Main1.TimerGeminiReconnect.Start()
             Exit Function
         End Try
     End Function
@@ -778,7 +780,7 @@ Public Class GeminiCore
             Main1.appLogger.writeDebug("Gemini: writeTCP (catStr=" + catStr + "): starting reconnect timer", DebugLevel.Level_0)
             Main1.drawGeminiConnIcons(False, "NOT CONNECTED", False)
             geminiAlive = False
-            If Main1.TimerGeminiReconnect.Enabled = False Then Main1.TimerGeminiReconnect.Start()
+            If Main1.TimerGeminiReconnect.Enabled = False And connectionClosedByUser = False Then Main1.TimerGeminiReconnect.Start()
             errStr = "cannot write to networkstream"
             Return "ERROR"
         End Try

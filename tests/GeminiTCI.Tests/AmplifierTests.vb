@@ -125,23 +125,34 @@ Public Class AmplifierTests
     Public Sub TheLinkDropsWithTheAmplifierAndComesBack()
         Connect(amp)
         amp.Stop()
-        Assert.True(WaitFor(Function() Not M.Gemini.geminiAlive AndAlso M.lblGeminiConnection.Text = "RECONNECTING"))
+        Assert.True(WaitFor(Function() Not M.Gemini.geminiAlive AndAlso M.lblGeminiConnection.Text = "RECONNECTING" AndAlso M.audioPAplayed))
+        ' While the port refuses, no attempt counts as a live link and the alarm is not re-armed.
+        Assert.False(Until(Function() Run(Function() M.Gemini.geminiAlive OrElse M.lblGeminiConnection.Text = "CONNECTED" OrElse Not M.audioPAplayed), 8))
+        [Do](Sub()
+                 M.extCmdBufferTime = Now
+                 M.processArguments("/pwrmax")
+             End Sub)
         amp.Start()
+        Assert.True(amp.WaitLine("PH"))
         Assert.True(amp.WaitLine("1234"))
         Assert.True(WaitFor(Function() M.Gemini.geminiAlive AndAlso M.lblGeminiConnection.Text = "CONNECTED"))
     End Sub
 
     <Fact>
     Public Sub ThePAIconClosesAndOpensTheLink()
-        Connect(amp)
-        [Do](Sub() Click(M.pbGemConnected))
-        Assert.True(WaitFor(Function() Not M.Gemini.geminiAlive AndAlso M.lblGeminiConnection.Text = "NOT CONNECTED" AndAlso M.pbGemDisconnected.Visible))
-        amp.Clear()
-        Threading.Thread.Sleep(2500)
-        Assert.DoesNotContain("1234", amp.Received())
-        [Do](Sub() Click(M.pbGemDisconnected))
-        Assert.True(amp.WaitLine("1234"))
-        Assert.True(WaitFor(Function() M.Gemini.geminiAlive AndAlso M.lblGeminiConnection.Text = "CONNECTED"))
+        Connect(amp, "Gemini-TCP", "UpdateIntervall", "50")
+        For i = 1 To 10
+            ' Clicks land at other points of the amplifier's poll.
+            Threading.Thread.Sleep(200 + i * 17)
+            [Do](Sub() Click(M.pbGemConnected))
+            Assert.True(WaitFor(Function() Not M.Gemini.geminiAlive AndAlso M.lblGeminiConnection.Text = "NOT CONNECTED" AndAlso M.pbGemDisconnected.Visible), "close " & i)
+            amp.Clear()
+            Threading.Thread.Sleep(If(i = 1, 2500, 300))
+            Assert.DoesNotContain("1234", amp.Received())
+            [Do](Sub() Click(M.pbGemDisconnected))
+            Assert.True(amp.WaitLine("1234"), "open " & i)
+            Assert.True(WaitFor(Function() M.Gemini.geminiAlive AndAlso M.lblGeminiConnection.Text = "CONNECTED"))
+        Next
     End Sub
 
     <Fact>
