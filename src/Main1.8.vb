@@ -147,6 +147,8 @@ Partial Public Class Main1
                 If debug = True Then
                     Main1.appLogger.writeDebug("Main: connectToTCI: openConnection", 0)
                 End If
+                ' A link opened here, also after a device switch, is not one the user closed.
+                TCI.connectionClosedByUser = False
                 Await TCI.OpenConnection(addrtouse, porttouse, TCIRadioNr)
             End If
 
@@ -167,10 +169,10 @@ Partial Public Class Main1
             'Port Config
             Dim addrtouse As String, porttouse As String
             Dim devicetouse As String
-            ' Reconnecting always reads the TCI1 address and port keys, whatever usedTCIDevice
-            ' holds.
-            addrtouse = GetSetting(appname, "TCI", "TCIaddress", "")
-            porttouse = GetSetting(appname, "TCI", "TCIport", "")
+            ' The keys of the device in use, as connectToTCI picks them (TCI1 for any other).
+            Dim dev As String = If(usedTCIDevice = "TCI2", "Dev2", If(usedTCIDevice = "TCI3", "Dev3", ""))
+            addrtouse = GetSetting(appname, "TCI", "TCIaddress" & dev, "")
+            porttouse = GetSetting(appname, "TCI", "TCIport" & dev, "")
             devicetouse = GetSetting(appname, "TCI", "TCIRadio", "")
             ' With no stored radio number, radio "1" is used.
             If devicetouse = "" Then devicetouse = "1"

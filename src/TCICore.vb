@@ -262,7 +262,6 @@ Public Class TCICore
                     diag.lblRadio.ForeColor = Color.Lime
                 End If
                 .TCICommState = True
-                .LblFreqFromRadio.ForeColor = Color.LawnGreen
                 .LblBandRadio.ForeColor = Color.LawnGreen
 
                 ' Define a buffer for receiving messages
@@ -299,7 +298,6 @@ Public Class TCICore
 
                         .TCICommState = True
 
-                        .LblFreqFromRadio.ForeColor = Color.LawnGreen
                         .LblBandRadio.ForeColor = Color.LawnGreen
 
                         ' Any received data counts as proof of life and stops the reconnect timer.

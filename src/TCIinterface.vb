@@ -54,7 +54,7 @@ Public Module TCIinterface
                         End If
                     End If
                 Case "trx"
-
+                    If mysplit(0) <> myvfo Then Exit Select
                     ' The second field is cast from text to Boolean, so a missing field or a value
                     ' other than true/false throws here.
                     If mysplit(1) Then
@@ -73,7 +73,7 @@ Public Module TCIinterface
                         Main1.LblRadioInterface.Text = "TCI " & mysplit(0)
                         Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received device=" & mysplit(0), 0)
                 Case "split_enable"
-
+                    If mysplit(0) <> myvfo Then Exit Select
                     If mysplit(1) Then
                         Main1.LblSplit.Visible = True
                         txVFO = "1"

@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.Windows.Forms
 Imports GeminiTCI
 
@@ -9,6 +10,9 @@ Public Class TciTests
     Private ReadOnly tci As New StandIn("tci", "SunSDR")
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' The next Re-Init would stop a split query cycle halfway and leave its tick count, so that
+        ' the next split change asks for nothing.
+        WaitFor(Function() Not M.TimerTCIQuery.Enabled)
         tci.Dispose()
         amp.Dispose()
     End Sub
@@ -20,7 +24,8 @@ Public Class TciTests
     Private Sub Connect(ParamArray extra As String())
         ReInit({"Radio", "Type", "TCI", "TCI", "TCIaddress", "127.0.0.1", "TCI", "TCIport", CStr(tci.Port),
                 "Amplifier", "GeminiAddress", "127.0.0.1", "Amplifier", "GeminiPort", CStr(amp.Port)}.Concat(extra).ToArray())
-        Assert.True(WaitFor(Function() M.TCICommState AndAlso M.LblRadioname.Text = "SunSDR" AndAlso M.Gemini.geminiAlive AndAlso M.lblBandGemini.Text <> "n/a"), "no TCI")
+        Assert.True(WaitFor(Function() M.TCICommState AndAlso M.LblRadioname.Text = "SunSDR" AndAlso M.Gemini.geminiAlive AndAlso M.lblBandGemini.Text <> "n/a" AndAlso
+                                Not M.TimerTCIQuery.Enabled), "no TCI")
     End Sub
 
     <Fact>
@@ -55,6 +60,35 @@ Public Class TciTests
     End Sub
 
     <Fact>
+    Public Sub OnlyOurReceiversSplitAndTransmitCountAndTransmitShowsUntilItEnds()
+        Connect()
+        tci.Send("vfo:0,1,21074000;")
+        tci.Send("split_enable:0,true;")
+        Assert.True(amp.WaitLine("B21MHz"))
+        Assert.True(WaitFor(Function() Not M.TimerTCIQuery.Enabled))
+        amp.Clear()
+        tci.Send("split_enable:1,false;")
+        tci.Send("trx:1,true;")
+        tci.Send("modulation:0,cw;")
+        Assert.True(WaitFor(Function() M.LblMode.Text = "CW"))
+        Assert.True(Run(Function() M.LblSplit.Visible AndAlso M.LabelTXRX.Text = "RX" AndAlso M.LblFreqFromRadio.ForeColor = Color.LawnGreen))
+        tci.Send("trx:0,true;")
+        tci.Send("modulation:0,usb;")
+        Assert.True(WaitFor(Function() M.LblMode.Text = "USB" AndAlso M.LabelTXRX.Text = "TX"))
+        Assert.Equal(Color.Tomato, Run(Function() M.LblFreqFromRadio.ForeColor))
+        tci.Send("trx:0,false;")
+        Assert.True(WaitFor(Function() M.LabelTXRX.Text = "RX" AndAlso M.LblFreqFromRadio.ForeColor = Color.LawnGreen))
+        Assert.DoesNotContain("B14MHz", amp.Received())
+    End Sub
+
+    <Fact>
+    Public Sub TheAmplifierTakesTheRadiosBandAtLogOn()
+        tci.Send("vfo:0,0,7074000;")
+        Connect()
+        Assert.True(amp.WaitLine("B7MHz"))
+    End Sub
+
+    <Fact>
     Public Sub RadioTwoListensToReceiverOne()
         Connect("TCI", "TCIRadio", "2")
         Assert.True(WaitFor(Function() M.LblBandRadio.Text = "7MHz"))
@@ -64,6 +98,11 @@ Public Class TciTests
         tci.Send("vfo:1,1,28074000;")
         tci.Send("split_enable:1,true;")
         Assert.True(amp.WaitLine("B28MHz"))
+        tci.Send("split_enable:0,false;")
+        tci.Send("trx:0,true;")
+        tci.Send("modulation:1,cw;")
+        Assert.True(WaitFor(Function() M.LblMode.Text = "CW"))
+        Assert.True(Run(Function() M.LblSplit.Visible AndAlso M.LabelTXRX.Text = "RX"))
         Assert.False(amp.Received().Contains("B21MHz"))
     End Sub
 
@@ -102,6 +141,29 @@ Public Class TciTests
             Assert.True(WaitFor(Function() M.LblRadioConnInfo.Visible AndAlso M.LblRadioConnInfo.Text = "127.0.0.1:" & dev3.Port))
             [Do](Sub() M.processArguments("/switchtci2"))
             Assert.True(WaitFor(Function() M.LblRadioname.Text = "Dev2" AndAlso M.usedTCIDevice = "TCI2"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AfterASwitchTheDeviceInUseIsKeptAliveAndReopened()
+        Using dev2 As New StandIn("tci", "Dev2")
+            Connect("TCI", "TCIaddressDev2", "127.0.0.1", "TCI", "TCIportDev2", CStr(dev2.Port))
+            [Do](Sub() M.processArguments("/switchtci2"))
+            Assert.True(WaitFor(Function() M.LblRadioname.Text = "Dev2" AndAlso M.TCICommState), "no switch")
+            dev2.Stop()
+            Assert.True(WaitFor(Function() Not M.TCICommState AndAlso M.LblConnState.Text = "RECONNECTING"), "no loss")
+            dev2.Start()
+            Assert.True(dev2.WaitLine("Here is GeminiTCI by N0CALL. Nice to see you again.", 20), "no reconnect")
+            Assert.True(WaitFor(Function() M.TCICommState AndAlso M.LblRadioname.Text = "Dev2"), "not back")
+            ' The rest of the server's state on connect is read first.
+            Threading.Thread.Sleep(500)
+            [Do](Sub() Click(M.pbRadioConnected))
+            Assert.True(WaitFor(Function() Not M.TCICommState AndAlso M.pbRadioDisconnected.Visible), "no close")
+            dev2.Clear()
+            tci.Clear()
+            [Do](Sub() Click(M.pbRadioDisconnected))
+            Assert.True(dev2.WaitLine("Here is GeminiTCI by N0CALL. Nice to see you again."), "not reopened")
+            Assert.Empty(tci.Received())
         End Using
     End Sub
 
