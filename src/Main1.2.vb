@@ -80,6 +80,8 @@ Partial Public Class Main1
         ' the ip/port check runs.
         If Me.UDPRadioNr = "" Then Me.UDPRadioNr = "1"
         Me.cbSelectUDPRadio.SelectedItem = Me.UDPRadioNr
+        ' The next report is shown even when its frequency equals the last one.
+        udplisten.oldFreq = ""
 
         ' If either setting is empty, the user is warned and the method returns before any socket
         ' or timer is started.

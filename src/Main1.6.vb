@@ -126,6 +126,7 @@ Partial Public Class Main1
             ' If nothing is selected, SelectedItem is Nothing and UDPRadioNr becomes Nothing.
             Dim newsel = CType(cbSelectUDPRadio.SelectedItem, String)
             UDPRadioNr = newsel
+            udplisten.oldFreq = ""
             ' Shows the connecting state at once, because the radio number has just changed.
             drawUDPConnIcons(False, "CONNECTING", True)
         End If

@@ -75,6 +75,7 @@ Module udplisten
                     Main1.LblFreqFromRadio.Text = UDPFreq
 
                     band = getBand(UDPFreqDouble / 100)
+                    Main1.RadioBand = band
                     Main1.LblBandRadio.Text = band
 
 

@@ -61,13 +61,33 @@ Public Class UdpTests
     Public Sub AnotherRadioNumberInTheComboIsFollowedAndReInitBindsThePortAgain()
         Listen()
         Assert.True(Run(Function() M.cbSelectUDPRadio.Visible AndAlso CStr(M.cbSelectUDPRadio.SelectedItem) = "1"))
-        [Do](Sub() M.cbSelectUDPRadio.SelectedItem = "2")
-        Report("2", "2107400")
+        Dim shown = Function(freq As Double, band As String) WaitFor(Function() M.LblFreqFromRadio.Text = String.Format("{0:0,000.00}", freq) AndAlso M.LblBandRadio.Text = band)
+        Report("1", "2107400")
         Assert.True(amp.WaitLine("B21MHz"))
+        Assert.True(shown(21074, "21MHz"))
+        ' After Re-Init and after a pick in the combo, a report as the last one is shown again.
         [Do](Sub() M.ToolStripMenuItemReInit.PerformClick())
-        Assert.True(WaitFor(Function() M.RUDPClient IsNot Nothing AndAlso M.Gemini.geminiAlive AndAlso M.lblBandGemini.Text = "21MHz"))
-        Report("1", "2807400")
+        Assert.True(WaitFor(Function() M.RUDPClient IsNot Nothing AndAlso M.Gemini.geminiAlive AndAlso M.lblBandGemini.Text = "21MHz" AndAlso M.LblBandRadio.Text = "n/a"))
+        Report("1", "2107400")
+        Assert.True(shown(21074, "21MHz"))
+        [Do](Sub() M.cbSelectUDPRadio.SelectedItem = "2")
+        Assert.True(Run(Function() M.LblBandRadio.Text = "n/a"))
+        Report("2", "2107400")
+        Assert.True(shown(21074, "21MHz"))
+        Report("2", "2807400")
         Assert.True(amp.WaitLine("B28MHz"))
+    End Sub
+
+    <Fact>
+    Public Sub TheAmplifierTakesTheReportedBandAtLogOn()
+        amp.Stop()
+        ReInit("Radio", "Type", "UDP", "UDP", "UDPIP", "127.0.0.1", "UDP", "UDPPort", CStr(port), "UDP", "UDPRadioNr", "1",
+               "Amplifier", "GeminiAddress", "127.0.0.1", "Amplifier", "GeminiPort", CStr(amp.Port))
+        Assert.True(WaitFor(Function() M.RUDPClient IsNot Nothing))
+        Report("1", "707400")
+        Assert.True(WaitFor(Function() M.LblBandRadio.Text = "7MHz"))
+        amp.Start()
+        Assert.True(amp.WaitLine("B7MHz"))
     End Sub
 
     <Fact>
