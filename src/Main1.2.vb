@@ -216,6 +216,7 @@ Partial Public Class Main1
             End If
 
             ' mode
+            Me.LblMode.Visible = True
             If Me.Rig.Mode = RigParamX.PM_SSB_U Then
                 Me.LblMode.Text = "USB"
             ElseIf Me.Rig.Mode = RigParamX.PM_SSB_L Then

@@ -288,6 +288,7 @@ Partial Public Class Main1
                 If TimerRadioConnFlash.Enabled Then
                     TimerRadioConnFlash.Stop()
                 End If
+                LblConnState.Visible = True
                 LblConnState.Text = "CONNECTED"
                 LblConnState.ForeColor = Color.LimeGreen
                 pbRadioConnected.Visible = True

@@ -51,10 +51,14 @@ Public Class OmniRigTests
         Rigs("Rig2.RigType=FT-991", "Rig2.Status=On-line", "Rig2.Freq=7074000")
         Start("1")
         Assert.True(WaitFor(Function() Not M.OmniRigCommState AndAlso M.LblConnState.Text = "OFFLINE" AndAlso M.lblCommDetails.Text.StartsWith("Rig is not configured")))
-        Rigs("Rig1.RigType=IC-7300", "Rig1.Status=Rig is not responding", "Rig1.Freq=14074000")
-        Assert.True(WaitFor(Function() M.lblCommDetails.Text = "Rig is not responding (IC-7300)" AndAlso M.LblConnState.Text = "OFFLINE"))
-        Rigs("Rig1.RigType=IC-7300", "Rig1.Status=On-line", "Rig1.Freq=14074000")
-        Assert.True(WaitFor(Function() M.OmniRigCommState AndAlso M.LblConnState.Text = "CONNECTED"))
+        For i = 1 To 5
+            Rigs("Rig1.RigType=IC-7300", "Rig1.Status=Rig is not responding", "Rig1.Freq=14074000")
+            Assert.True(WaitFor(Function() M.lblCommDetails.Text = "Rig is not responding (IC-7300)" AndAlso M.LblConnState.Text = "OFFLINE"))
+            Threading.Thread.Sleep(i * 150)
+            Rigs("Rig1.RigType=IC-7300", "Rig1.Status=On-line", "Rig1.Freq=14074000")
+            Assert.True(WaitFor(Function() M.OmniRigCommState AndAlso M.LblConnState.Text = "CONNECTED"))
+            Assert.True(Run(Function() M.LblConnState.Visible), "outage " & i)
+        Next
     End Sub
 
     <Fact>
@@ -72,9 +76,11 @@ Public Class OmniRigTests
     Public Sub ShowRigParamsNamesTheModesAndLeavesFrequenciesOutsideTheBands()
         Rigs("Rig1.RigType=IC-7300", "Rig1.Status=On-line", "Rig1.Freq=14074000", "Rig1.Mode=PM_SSB_U")
         Start("1")
+        ' Hidden as the designer starts it.
+        [Do](Sub() M.LblMode.Visible = False)
         For Each kv In New Dictionary(Of String, String) From {{"PM_SSB_L", "LSB"}, {"PM_FM", "FM"}, {"PM_CW_L", "CW"}, {"PM_DIG_L", "Data"}, {"PM_AM", "AM"}, {"PM_SSB_U", "USB"}}
             Rigs("Rig1.RigType=IC-7300", "Rig1.Status=On-line", "Rig1.Freq=14074000", "Rig1.Mode=" & kv.Key)
-            Assert.True(WaitFor(Function() M.LblMode.Text = kv.Value), kv.Key)
+            Assert.True(WaitFor(Function() M.LblMode.Text = kv.Value AndAlso M.LblMode.Visible), kv.Key)
         Next
         amp.Clear()
         Rigs("Rig1.RigType=IC-7300", "Rig1.Status=On-line", "Rig1.Freq=15000000", "Rig1.Mode=PM_SSB_U")
