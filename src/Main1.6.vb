@@ -81,9 +81,8 @@ Partial Public Class Main1
             appLogger.writeDebug("Setting DisableCheckUpdates: " & GetSetting(appname, "General", "DisableCheckUpdates", ""), 0)
             appLogger.writeDebug("main_load", 0)
             ' The title marker is added only after every read above has succeeded, because any
-            ' exception skips straight to the Catch. Calling this method twice appends the marker
-            ' twice.
-            Text = Text & "   D E B U G   M O D E"
+            ' exception skips straight to the Catch.
+            If Not Text.EndsWith("   D E B U G   M O D E") Then Text = Text & "   D E B U G   M O D E"
         Catch e As Exception
 
         End Try
