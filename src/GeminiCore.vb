@@ -403,6 +403,11 @@ Public Class GeminiCore
                     Main1.lblTrip.Height = Main1.Height
                     Main1.lblTrip.Visible = True
                     Main1.lblTrip.BringToFront()
+                    mini.lblTrip.Text = "Trip: " + newTrip + vbLf + "Click to clear trip"
+                    mini.lblTrip.Width = mini.Width
+                    mini.lblTrip.Height = mini.Height
+                    mini.lblTrip.Visible = True
+                    mini.lblTrip.BringToFront()
                     If Main1.mini100Enabled = True Then
                         mini100.LblTrip.Text = "Trip: " + newTrip + vbLf + "Click to clear trip"
                         mini100.LblTrip.Visible = True

@@ -36,7 +36,8 @@ Public Class updater
                 ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
                 ' The protocol setting is process-wide, so later web requests in this program also
                 ' use TLS 1.2 only.
-                remoteVersion = Await httpClient.GetStringAsync(versionFileUrl)
+                ' White space around the version, such as a closing line break, is not part of it.
+                remoteVersion = (Await httpClient.GetStringAsync(versionFileUrl)).Trim()
 
             End Using
 

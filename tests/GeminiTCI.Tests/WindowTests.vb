@@ -112,7 +112,8 @@ Public Class WindowTests
         [Do](Sub() M.AboutToolStripMenuItem.PerformClick())
         Dim a As about = Run(Function() GeminiTCI.My.MyProject.Forms.about)
         Assert.True(WaitFor(Function() a.Visible AndAlso a.Label1.Text = Application.ProductName AndAlso a.Label2.Text = Application.ProductVersion))
-        Using newer As New VersionServer("9.9.9")
+        ' A version file ends in a line break, as most text files do.
+        Using newer As New VersionServer("9.9.9" & vbLf)
             CheckFromAbout(newer.Url)
             Assert.True(WaitFor(Function() GeminiTCI.My.MyProject.Forms.updater.Visible), "no updater")
             [Do](Sub()
@@ -122,7 +123,7 @@ Public Class WindowTests
                      u.Close()
                  End Sub)
         End Using
-        Using same As New VersionServer(Run(Function() Application.ProductVersion))
+        Using same As New VersionServer(Run(Function() Application.ProductVersion) & vbLf)
             CheckFromAbout(same.Url)
             Assert.True(WaitFor(Function() same.Requests = 1), "no request")
             Threading.Thread.Sleep(500)
