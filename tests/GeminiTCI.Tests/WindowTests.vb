@@ -78,6 +78,7 @@ Public Class WindowTests
     <Fact>
     Public Sub TheTrayIconShowsTheMainWindowAndOpensTheTrayMenu()
         Connect(amp)
+        Assert.NotNull(Run(Function() GeminiTCI.My.MyProject.Forms.trayhelper.tray.Icon))
         [Do](Sub()
                  M.Hide()
                  Raise(GeminiTCI.My.MyProject.Forms.trayhelper, "tray_MouseClick", Nothing, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
