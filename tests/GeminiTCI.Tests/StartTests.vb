@@ -23,6 +23,8 @@ Public Class StartTests
             amp.Start()
             Assert.True(amp.WaitLine("1234"))
             Assert.True(amp.WaitLine("PH"), app.Log)
+            ' The antenna command carries the amplifier's band, known once its first poll is answered.
+            Assert.True(amp.WaitLine("P"), app.Log)
             Assert.True(app.Start("/antc").WaitForExit(30000))
             Assert.True(amp.WaitLine("B14MHz,C"), app.Log)
         End Using
