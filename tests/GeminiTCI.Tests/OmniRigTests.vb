@@ -18,10 +18,18 @@ Public Class OmniRigTests
     End Sub
 
     ''' <summary>
-    ''' Writes what OmniRig's rigs report (the stand-in reads the file every half second).
+    ''' Writes what OmniRig's rigs report (the stand-in reads the file every half second; a write
+    ''' that meets that read is tried again).
     ''' </summary>
     Private Sub Rigs(ParamArray lines As String())
-        File.WriteAllLines(rigFile, lines)
+        Assert.True(Until(Function()
+                              Try
+                                  File.WriteAllLines(rigFile, lines)
+                                  Return True
+                              Catch ex As IOException
+                                  Return False
+                              End Try
+                          End Function))
     End Sub
 
     Private Sub Start(rigNr As String)
