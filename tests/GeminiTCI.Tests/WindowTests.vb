@@ -173,9 +173,12 @@ Public Class WindowTests
         Dim logDir As String = Path.Combine(Path.GetTempPath(), "gmc-log-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(logDir)
         Connect(amp, "General", "AudioRadioLost", "True", "General", "Debug", "1", "General", "DebugPath", logDir)
-        Assert.True(Run(Function() M.AlarmRadio AndAlso M.pbAlarmRadioOn.Visible AndAlso Not M.AlarmGemini))
+        [Do](Sub()
+                 Assert.True(M.AlarmRadio AndAlso M.pbAlarmRadioOn.Visible AndAlso Not M.AlarmGemini)
+                 Assert.Equal("Gemini Multi Control   D E B U G   M O D E", M.Text)
+             End Sub)
         Assert.Contains("Setting GeminiAddress: 127.0.0.1", File.ReadAllText(Directory.GetFiles(logDir).Single()))
-        ' Each initApp in debug mode (here a Re-Init) keeps one mark in the title.
+        ' A second initApp in debug mode (here a Re-Init) keeps one mark in the title.
         Dim before As GeminiCore = Run(Function() M.Gemini)
         [Do](Sub() M.ToolStripMenuItemReInit.PerformClick())
         Assert.True(WaitFor(Function() M.Gemini IsNot before AndAlso M.Gemini.geminiAlive))
