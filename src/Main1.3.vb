@@ -374,8 +374,8 @@ Partial Public Class Main1
                     mini100.pbLEDRadioNOK.Visible = True
                 End If
 
-                ' The wording comes from previousTCIState, not from text: "1" shows RECONNECTING,
-                ' anything else shows CONNECTING.
+                ' While connecting the wording comes from previousTCIState, not from text: "1"
+                ' shows RECONNECTING, anything else shows CONNECTING.
                 If connecting Then
                     If previousTCIState = "1" Then
                         LblConnState.Text = "RECONNECTING"
@@ -385,6 +385,7 @@ Partial Public Class Main1
 
                     LblConnState.ForeColor = Color.Yellow
                 Else
+                    LblConnState.Text = text
                     LblConnState.ForeColor = Color.Orange
                 End If
             End If

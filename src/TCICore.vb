@@ -8,6 +8,8 @@ Public Class TCICore
     Public listenerRunning As Boolean
 
     Private ws As New ClientWebSocket()
+    ' The last send queued. A websocket takes one send at a time, so each waits for the one before.
+    Private sending As Task = Task.FromResult(True)
 
     Public Function getWSState() As Object
         Try
@@ -26,7 +28,8 @@ Public Class TCICore
             Dim segment As New ArraySegment(Of Byte)(buffer)
             ' SendAsync is not awaited, so True means the socket was Open when the send was
             ' queued, not that the send completed.
-            ws.SendAsync(segment, WebSocketMessageType.Text, True, CancellationToken.None)
+            Dim socket As ClientWebSocket = ws
+            sending = sending.ContinueWith(Function(t) socket.SendAsync(segment, WebSocketMessageType.Text, True, CancellationToken.None)).Unwrap()
             success = True
             With Main1
                 .drawTCIConnIcons(True, "CONNECTED", False)
@@ -84,7 +87,7 @@ Public Class TCICore
                 .TimerTCIAlive.Stop()
             End If
             Main1.appLogger.writeDebug("TCI: Connection closed")
-            .drawTCPIPConnIcons(False, "NOT CONNECTED", False)
+            .drawTCIConnIcons(False, "NOT CONNECTED", False)
         End With
 
     End Sub
@@ -179,13 +182,16 @@ Public Class TCICore
 
                     Main1.appLogger.writeDebug("TCI: openConnection. Start Listener")
 
-                    Await StartListen(radionr)
+                    ' The listener runs until the socket closes; the queries below go out while it
+                    ' listens.
+                    Dim listening As Task = StartListen(radionr)
 
                     'I'm passing this because both sub receiver should be on at same time
                     Dim splitvar = If(radionr = "1" OrElse radionr = "", "0", "1")
                     sendTci("SPLIT_ENABLE:" + splitvar + ";")
                     sendTci("VFO:" + splitvar + ",0;")
                     sendTci("VFO:" + splitvar + ",1;")
+                    Await listening
 
                 Else
                     Main1.appLogger.writeDebug("TCI: openConnection. websocket is NOT open", LogLevel.Error)
@@ -206,7 +212,8 @@ Public Class TCICore
                 End If
             Catch ex As Exception
                 Main1.appLogger.writeDebug("TCI: openConnection EXCEPTION: " + ex.Message, LogLevel.Error)
-                If Not .TimerTCIAlive.Enabled Then
+                ' A close by the user also ends the listener here; it is not reconnected.
+                If Not .TimerTCIAlive.Enabled AndAlso Not connectionClosedByUser Then
                     .TimerTCIAlive.Start()
                     Main1.appLogger.writeDebug("TCI: openConnection. Starting TimerTCIAlive from CATCH", LogLevel.Debug)
                 End If
@@ -340,6 +347,7 @@ Public Class TCICore
 
                     ' A ClientWebSocket accepts ConnectAsync only once, so each attempt needs a
                     ' new instance.
+                    ws?.Dispose()
                     ws = New ClientWebSocket()
                     .TCICommState = False
                     Await Connect(ip, port, radionr)
@@ -357,8 +365,8 @@ Public Class TCICore
                     End If
                 Catch ex As Exception
                     Main1.appLogger.writeDebug("TCI: reConnect EXCEPTION: " & ex.Message, LogLevel.Error)
-                    ' restart the alive timer to try again
-                    .TimerTCIAlive.Start()
+                    ' restart the alive timer to try again, unless the user closed the link
+                    If Not connectionClosedByUser Then .TimerTCIAlive.Start()
                 Finally
                     ' This is reset even when Connect throws, so the next timer tick can try
                     ' again.

@@ -31,6 +31,8 @@ Public Class TciTests
     <Fact>
     Public Sub FollowsTheRadioAndSwitchesTheAmplifiersBand()
         Connect("Amplifier", "PWR-40", "HIGH", "Amplifier", "State-40", "Receive")
+        ' The queries after the connect go out while the link listens.
+        Assert.True(tci.WaitLine("VFO:0,1;"), "no queries")
         [Do](Sub()
                  Assert.Equal("14MHz", M.LblBandRadio.Text)
                  Assert.Equal("USB", M.LblMode.Text)
@@ -124,6 +126,7 @@ Public Class TciTests
         tci.Clear()
         Threading.Thread.Sleep(5000)
         Assert.Empty(tci.Received())
+        Assert.False(Run(Function() M.TimerTCIAlive.Enabled))
         [Do](Sub() Click(M.pbRadioDisconnected))
         Assert.True(tci.WaitLine("Here is GeminiTCI by N0CALL. Nice to see you again."))
         Assert.True(WaitFor(Function() M.TCICommState AndAlso M.LblBandRadio.Text = "14MHz"))
