@@ -27,7 +27,7 @@ Public Class GeminiCore
     Private errStr As String
     Private IPStr As String
     Private PortStr As String
-    Private portnr As Short
+    Private portnr As Integer
     Private fName As String    'use if needed for a File Reading or Writing Functions
     Private returndata As String = ""
     Private isreconnecting As Boolean
@@ -328,9 +328,8 @@ Public Class GeminiCore
                     MsgBox("Please check IP-Address and port for Gemini in Setup!")
                     Exit Function
                 End If
-                ' portnr is a Short. A port above 32767 throws an overflow, which the catch below
-                ' logs, and connect is not called.
-                portnr = CInt(PortStr)          'Port is an short Variable
+                ' A non-numeric port throws, which the catch below logs, and connect is not called.
+                portnr = CInt(PortStr)
                 Main1.appLogger.writeDebug("Gemini: openConnection: call connect()", DebugLevel.Level_0)
                 Await connect(IPStr, portnr, gemTCPconnectTO)
             End If
@@ -757,10 +756,10 @@ Public Class GeminiCore
                             Dim buffer(known - 1) As Byte
                             Await networkStream.ReadAsync(buffer, 0, known)
                             sb.Append(Encoding.ASCII.GetString(buffer, 0, known))
-                            ' A reply is accepted only once it holds at least 2 characters and
-                            ' starts with the expected letter. Example: "S" needs a reply
-                            ' beginning with "S".
-                            If sb.Length < 2 Then
+                            ' A reply is accepted only once it holds both its lines (the letter
+                            ' and the answer, each ending in LF) and starts with the expected
+                            ' letter. Example: "S" needs a reply beginning with "S".
+                            If sb.ToString().Split(CChar(vbLf)).Length < 3 Then
                                 Continue Do
                             End If
                             If sb(0) <> readSuffix(0) Then

@@ -526,9 +526,11 @@ Partial Public Class Main1
             lblBandGemini.Visible = False
             cbBandSelect.Visible = True
             cbBandSelect.DroppedDown = True
-            ' This is set after the list opens. If the label text matches an item and the index
-            ' changes, SelectedIndexChanged fires and switchBand runs with the current band.
+            ' This is set after the list opens. Showing the current band is no pick, so
+            ' SelectedIndexChanged is not handled meanwhile and switches nothing.
+            RemoveHandler cbBandSelect.SelectedIndexChanged, AddressOf cbBandSelect_SelectedIndexChanged
             cbBandSelect.SelectedItem = lblBandGemini.Text ' default the listbox to the current band
+            AddHandler cbBandSelect.SelectedIndexChanged, AddressOf cbBandSelect_SelectedIndexChanged
         Catch ex As Exception
             appLogger.writeDebug("Main1: btnBandSelect - EXCEPTION: " + ex.Message, Logger.LogLevels.Errors)
         End Try

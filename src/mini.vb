@@ -282,11 +282,13 @@ Public Class mini
     Private Sub lblBandGemini_Click(sender As Object, e As EventArgs) Handles lblBandGemini.Click
         Try
             ' The label and the combo box take turns in the same spot; the selection handler swaps
-            ' them back.
+            ' them back. Showing the current band is no pick, so it switches nothing.
             lblBandGemini.Visible = False
             cbBandSelect.Visible = True
             cbBandSelect.DroppedDown = True
+            RemoveHandler cbBandSelect.SelectedIndexChanged, AddressOf cbBandSelect_SelectedIndexChanged
             cbBandSelect.SelectedItem = lblBandGemini.Text
+            AddHandler cbBandSelect.SelectedIndexChanged, AddressOf cbBandSelect_SelectedIndexChanged
         Catch ex As Exception
             Main1.appLogger.writeDebug("Mini: btnBandSelect - EXCEPTION: " & ex.Message, 2)
         End Try

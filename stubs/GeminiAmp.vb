@@ -1,7 +1,7 @@
 ' Stand-in for the Gemini HF-1K / DX1200 amplifier: keeps the amplifier's state, changes it by the
 ' commands it receives and answers S, P and Z from it (../shared/gemini-protocol.md).
 ' Lines on standard input NAME=value replace a status field, e.g. PTT=TX, POWER=350W600,
-' TEMPERATURE=63, TRIP=SWR.
+' TEMPERATURE=63, TRIP=SWR; PAUSE=<ms> sends each answer line that long after its command letter.
 Imports System.IO
 Imports System.Net.Sockets
 Imports System.Text
@@ -12,12 +12,14 @@ Public Class GeminiAmp
         {"BAND", "14MHZ"}, {"ANTENNA", "A"}, {"POWER", "0W0"}, {"VSWR", "0"}, {"CURRENT", "0"},
         {"TEMPERATURE", "35"}, {"STATE", "STANDBY"}, {"PTT", "RX"}, {"TRIP", "NONE"}}
     Private powerLevel As String = "PL"
+    Private pause As Integer
     Private ReadOnly stateLock As New Object
 
     Public Sub Condition(line As String)
         Dim eq As Integer = line.IndexOf("="c)
         If eq < 0 Then Return
         Dim name As String = line.Substring(0, eq).Trim().ToUpper()
+        If name = "PAUSE" Then pause = CInt(line.Substring(eq + 1).Trim())
         SyncLock stateLock
             If status.ContainsKey(name) Then status(name) = line.Substring(eq + 1).Trim()
         End SyncLock
@@ -42,7 +44,14 @@ Public Class GeminiAmp
             line = line.Trim()
             Program.Print(line)
             Dim reply As String = Command(line)
-            If reply IsNot Nothing Then Send(stream, line & vbLf & reply & vbLf)
+            If reply IsNot Nothing AndAlso pause > 0 Then
+                ' The answer line comes in a segment of its own.
+                Send(stream, line & vbLf)
+                Threading.Thread.Sleep(pause)
+                Send(stream, reply & vbLf)
+            ElseIf reply IsNot Nothing Then
+                Send(stream, line & vbLf & reply & vbLf)
+            End If
         Loop
     End Sub
 

@@ -17,6 +17,8 @@ Public Class AmplifierTests
     ''' </summary>
     Private Sub PickBand(band As String)
         [Do](Sub() M.btnBandSelect.PerformClick())
+        ' Opening the list shows the current band and switches nothing.
+        Assert.True(Run(Function() M.cbBandSelect.Visible), "list closed")
         [Do](Sub() M.cbBandSelect.SelectedItem = band)
     End Sub
 
@@ -47,6 +49,10 @@ Public Class AmplifierTests
         amp.Send("VSWR=3.5")
         Assert.True(WaitFor(Function() M.LblTemp.ForeColor = Color.Orange AndAlso M.pbTemp2.Visible AndAlso M.pbSWRindicator.Right = M.pbSWRMeter.Right))
         Assert.True(WaitFor(Function() M.BackColor = Color.Red))
+        ' An answer whose lines come in two TCP segments is read whole.
+        amp.Send("PAUSE=100")
+        amp.Send("TEMPERATURE=41")
+        Assert.True(WaitFor(Function() M.LblTemp.Text = "41.0° C"), "answer in two segments")
     End Sub
 
     <Fact>

@@ -56,6 +56,7 @@ Public Class MiniViewTests
         amp.Send("TEMPERATURE=62")
         Assert.True(WaitFor(Function() Mini.LblTemp.Text = "62.0° C" AndAlso Mini.LblTemp.ForeColor = Color.Yellow))
         [Do](Sub() Click(Mini.lblBandGemini))
+        Assert.True(Run(Function() Mini.cbBandSelect.Visible))
         [Do](Sub() Mini.cbBandSelect.SelectedItem = "7MHz")
         Assert.True(amp.WaitLine("B7MHz"))
         Assert.True(WaitFor(Function() Mini.lblBandGemini.Text = "7MHz"))
