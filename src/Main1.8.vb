@@ -199,10 +199,12 @@ Partial Public Class Main1
             If debug = True Then
                 Main1.appLogger.writeDebug("Main1: connectToTCPIPCat, calling tcpcat.main", 0)
             End If
-            ' Any exception from tcpcat.main ends here without being logged, even with debug on.
+            ' Any exception from tcpcat.main ends here and is logged.
             Await tcpcat.main(False)
         Catch ex As Exception
-
+            If debug = True Then
+                Main1.appLogger.writeDebug("Main1: connectToTCPIPCat - EXCEPTION: " & ex.Message, 2)
+            End If
         End Try
     End Function
 

@@ -178,19 +178,19 @@ Public Class tcpcat
         If InStr(Str, ";") > 0 Then
             For Each substring In Str.split(";")
                 VFOStr = substring.replace("ZZ", "")
-                If InStr(VFOStr, "F" & vfo) > 0 Then
+                If InStr(VFOStr, "F" & vfo) > 0 AndAlso VFOStr.Length >= 13 Then
                     ' Removing every "ZZ" first lets both "ZZFA..." and "FA..." replies match. The
                     ' two letters after that are skipped and the next 11 digits are the frequency
                     ' in Hz. For example, "ZZFA00014200000" becomes "FA00014200000", which yields
-                    ' "00014200000". A matching piece shorter than 13 characters makes Substring
-                    ' throw, and this function does not catch it. If several pieces match, the
-                    ' last one wins.
+                    ' "00014200000". A matching piece shorter than 13 characters, such as a reply
+                    ' read only in part, is passed over. If several pieces match, the last one
+                    ' wins.
                     freqStr = VFOStr.Substring(2, 11)
                 End If
             Next
         Else
             VFOStr = Str.Replace("ZZ", "")
-            If InStr(VFOStr, "F" & vfo) > 0 Then freqStr = VFOStr.Substring(2, 11)
+            If InStr(VFOStr, "F" & vfo) > 0 AndAlso VFOStr.Length >= 13 Then freqStr = VFOStr.Substring(2, 11)
 
         End If
 
@@ -230,7 +230,8 @@ Public Class tcpcat
             ' The state is cleared before the stream is closed. Closing makes the listener's next
             ' write fail, which ends its loop.
             Main1.TCPIPCommState = False
-            tcpClient1.GetStream().Close()
+            ' A client the radio has already dropped has no stream, but is still closed below.
+            If tcpClient1.Connected Then tcpClient1.GetStream().Close()
             tcpClient1.Close()
             tcpClient1.Dispose()
             ' isAlive checks for Nothing, so calls after a close return False instead of throwing.
@@ -306,6 +307,7 @@ Public Class tcpcat
 
         Catch ex As Exception
             Main1.appLogger.writeDebug("TCPIPCat: EXCEPTION in connect - " & ex.Message, 2)
+            tcpClient1.Close()
             connectResult = False
         End Try
 

@@ -35,6 +35,9 @@ Public Class TcpCatTests
         cat.Send("ZZFA00007074000;ZZMD03;")
         Assert.True(amp.WaitLine("B7MHz"))
         Assert.True(WaitFor(Function() M.LblBandRadio.Text = "7MHz" AndAlso M.LblMode.Text = "CW"))
+        ' A frequency answer read only in part is passed over and the polling goes on.
+        cat.Send("ZZFA0002;ZZMD00;")
+        Assert.True(WaitFor(Function() M.LblMode.Text = "LSB"), "polling stopped")
         cat.Send("ZZFB00021074000;ZZSW1;")
         Assert.True(amp.WaitLine("B21MHz"))
         Assert.True(WaitFor(Function() M.LblSplit.Visible AndAlso M.LblFreqFromRadio.Text = String.Format("{0:0,000.00}", 21074)))
