@@ -91,8 +91,8 @@ Public Class temp
         tempwarningmed = GetSetting("GeminiMultiControl", "Amplifier", "TempWarnMed", "")
         Main1.appLogger.writeDebug("Temp: read settings - temp warning high=" & tempwarninghigh, 0)
         Main1.appLogger.writeDebug("Temp: read settings - temp warning med=" & tempwarningmed, 0)
-        ' An empty setting falls back to 65 and 61. These defaults are the same whether or not
-        ' Fahrenheit is in use.
+        ' An empty setting falls back to 65 and 61. Settings and defaults are in Celsius; with
+        ' Fahrenheit in use they are converted below, as the chart's readings are.
         If tempwarninghigh = "" Then
             tempwarninghighDbl = 65
         Else
@@ -102,6 +102,10 @@ Public Class temp
             tempwarningmedDbl = 61
         Else
             tempwarningmedDbl = CDbl(tempwarningmed)
+        End If
+        If Main1.useFahrenheit Then
+            tempwarninghighDbl = helper.CelsiusToFahrenheit(tempwarninghighDbl)
+            tempwarningmedDbl = helper.CelsiusToFahrenheit(tempwarningmedDbl)
         End If
         Main1.appLogger.writeDebug("Temp: use settings - temp warning high=" & tempwarninghighDbl, 0)
         Main1.appLogger.writeDebug("Temp: use settings - temp warning med=" & tempwarningmedDbl, 0)
@@ -193,7 +197,7 @@ Public Class temp
                 ResetXAxis(startTimeChart)
             End If
         Catch ex As Exception
-
+            Main1.appLogger.writeDebug("Temp: TimerGetData - EXCEPTION: " & ex.Message, 2)
         End Try
     End Sub
 

@@ -41,7 +41,10 @@ Public Class updater
 
             End Using
 
-            If remoteVersion <> localVersion Then
+            ' Only a newer version is offered (build metadata after "+" aside); a text that is no
+            ' version number is offered when it differs.
+            Dim remote As Version = Nothing, local As Version = Nothing
+            If If(Version.TryParse(remoteVersion, remote) AndAlso Version.TryParse(localVersion.Split("+"c)(0), local), remote > local, remoteVersion <> localVersion) Then
                 ' Controls may only be changed on the UI thread, and this code can resume on
                 ' another thread after the await. Keep both branches identical.
                 If InvokeRequired = True Then

@@ -52,6 +52,16 @@ Public Class WindowTests
              End Sub)
         [Do](Sub() M.TempToolStripMenuItem.PerformClick())
         Assert.True(WaitFor(Function() GeminiTCI.My.MyProject.Forms.temp.Visible AndAlso GeminiTCI.My.MyProject.Forms.temp.TopMost))
+        ' In Fahrenheit the default warning levels (65 and 61 °C) are converted too: 35 °C is green.
+        [Do](Sub() GeminiTCI.My.MyProject.Forms.temp.Close())
+        amp.Send("TEMPERATURE=35")
+        Assert.True(WaitFor(Function() M.LblTemp.Text = "35.0° C"))
+        Connect(amp, "Amplifier", "TempAutostart", "1", "Amplifier", "UseFahrenheit", "1")
+        Assert.True(WaitFor(Function()
+                                t = GeminiTCI.My.MyProject.Forms.temp
+                                Return t.Visible AndAlso t.Chart1.Series(0).Points.Count >= 2
+                            End Function))
+        Assert.True(Run(Function() t.lblCurrTemp.Text = "95.0° F" AndAlso t.Chart1.Series(0).Points.All(Function(p) p.Color = Color.LimeGreen)), "Fahrenheit")
     End Sub
 
     <Fact>
@@ -130,6 +140,12 @@ Public Class WindowTests
             Threading.Thread.Sleep(500)
             Assert.False(Run(Function() GeminiTCI.My.MyProject.Forms.updater.Visible))
             Assert.True(NoMessageBox())
+        End Using
+        Using older As New VersionServer("0.9.9")
+            CheckFromAbout(older.Url)
+            Assert.True(WaitFor(Function() older.Requests = 1), "no request")
+            Threading.Thread.Sleep(500)
+            Assert.False(Run(Function() GeminiTCI.My.MyProject.Forms.updater.Visible))
         End Using
         CheckFromAbout("http://127.0.0.1:" & StandIn.FreePort() & "/gmc-version.txt")
         Assert.StartsWith("Fehler beim Überprüfen der Version", Answer())
