@@ -188,7 +188,7 @@ Partial Public Class setup
             If Not tbDebugPath.Text = "" Then
                 SaveSetting("GeminiMultiControl", "General", "DebugPath", tbDebugPath.Text)
             Else
-                SaveSetting("GeminiMultiControl", "General", "DebugPath", "5")
+                SaveSetting("GeminiMultiControl", "General", "DebugPath", My.Computer.FileSystem.SpecialDirectories.MyDocuments)
             End If
 
             SaveSetting("GeminiMultiControl", "General", "AudioRadioLostFile", tbAudioRadioConnectionLost.Text)
@@ -428,7 +428,7 @@ Partial Public Class setup
 
     Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles pbSelectDebugPath.Click
         Try
-            FolderBrowserDialog1.SelectedPath = 5
+            FolderBrowserDialog1.SelectedPath = My.Computer.FileSystem.SpecialDirectories.MyDocuments
             FolderBrowserDialog1.Description = "Please select the folder for the debug files"
             FolderBrowserDialog1.ShowNewFolderButton = True
             ' The path is taken only on OK, so cancelling keeps the current folder.

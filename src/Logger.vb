@@ -52,6 +52,8 @@ Public Class Logger
                 End If
                 ' Debug-Schreiben
 
+                ' Only one thread opens the file, even when the first calls come at once.
+                SyncLock logLock
                 If debugFile = "" Then
                     ' The log file is created only on the first enabled call, then reused. A start
                     ' at 03.04.2024 15:30:12 gives geminimulticontrol_debug_03042024_153012.log.
@@ -62,6 +64,7 @@ Public Class Logger
                     debugFile = Path.Combine(debugpath, String.Format("geminimulticontrol_debug_{0}.log", currentTime))
                     FileOpen(1, debugFile, OpenMode.Output, OpenAccess.Write, OpenShare.Shared)
                 End If
+                End SyncLock
                 Dim currentTime1 As String = DateTime.Now.ToString("dd.MM.yyyy HH:mm:ss")
                 Dim strData As String = currentTime1 & ": " & txt & vbLf
                 ' Serialises writes to the shared file number 1.

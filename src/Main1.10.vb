@@ -41,7 +41,8 @@ Partial Public Class Main1
                     OmniRigEngine.DialogVisible = True
 
                 Case "None"
-
+                    ' No link to open, so diagnostics keep their state.
+                    Exit Sub
             End Select
 
             If diagActive Then

@@ -257,9 +257,9 @@ Partial Public Class Main1
                 OmniRigGetTRXName = "- - -"
                 Exit Function
             End If
-            ' This reads Rig1 whatever OurRigNo holds. It returns "- - -" when the engine is
-            ' missing or the call fails.
-            OmniRigGetTRXName = Me.OmniRigEngine.Rig1.RigType
+            ' This reads the rig OurRigNo holds (Rig1 for any number but 2). It returns "- - -"
+            ' when the engine is missing or the call fails.
+            OmniRigGetTRXName = If(OurRigNo = 2, Me.OmniRigEngine.Rig2, Me.OmniRigEngine.Rig1).RigType
         Catch ex As Exception
             If debug = True Then appLogger.writeDebug("Main: OmniRigGetTRXName - EXCEPTION: ", 2)
             OmniRigGetTRXName = "- - -"

@@ -16,7 +16,8 @@ Partial Public Class Main1
         Try
             Do
                 ' The loop has no exit condition; it ends only when an exception is thrown, such
-                ' as when the client is closed, and the empty catch then stops listening.
+                ' as when the client is closed, and the catch then logs it and stops listening.
+                ' ReadUDPXml catches its own errors, so a bad report does not end it.
                 Dim udpResponse As UdpReceiveResult = Await RUDPClient.ReceiveAsync()
                 ' ASCII decoding turns any byte above 127 into "?".
                 Dim data As String = System.Text.Encoding.ASCII.GetString(udpResponse.Buffer)
@@ -24,7 +25,7 @@ Partial Public Class Main1
                 udplisten.ReadUDPXml(data, UDPRadioNr)
             Loop
         Catch ex As Exception
-
+            If debug Then appLogger.writeDebug("Main1: udplistener stopped - EXCEPTION: " & ex.Message, 2)
         End Try
     End Function
 

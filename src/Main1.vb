@@ -235,10 +235,10 @@ Partial Public Class Main1
             CheckDonationKey()
 
             geminiModel = GetSetting(appname, "Amplifier", "GeminiModel")
-            ' The 70MHz entry is offered only for the DX1200 model and is removed for any other
-            ' model.
+            ' The 70MHz entry is offered only for the DX1200 model, once, and is removed for any
+            ' other model.
             If (geminiModel = "DX1200") Then
-                cbBandSelect.Items.Add("70MHz")
+                If Not cbBandSelect.Items.Contains("70MHz") Then cbBandSelect.Items.Add("70MHz")
             Else
                 If (cbBandSelect.Items.Contains("70MHz")) Then
                     cbBandSelect.Items.Remove("70MHz")
@@ -678,10 +678,11 @@ Partial Public Class Main1
         Dim x As Integer = Panel1.Width \ 2
         Dim y1 As Integer = 0
         Dim y2 As Integer = Panel1.Height
-        Dim pen1 As New System.Drawing.Pen(Color.Gray, 1) ' The "1" represents the thickness of the line
+        Using pen1 As New System.Drawing.Pen(Color.Gray, 1) ' The "1" represents the thickness of the line
 
         ' Vertical line
         e.Graphics.DrawLine(pen1, x, y1, x, y2)
+        End Using
     End Sub
 
     Private Sub OmniRigEngine_StatusChange(ByVal RigNumber As Long) Handles OmniRigEngine.StatusChange

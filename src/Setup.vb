@@ -38,7 +38,7 @@ Partial Public Class setup
             ' These fixed values must stay within each control's Minimum..Maximum, or the load
             ' stops before the saved values are restored.
             numHighSWR.Value = 2
-            tbDebugPath.Text = 5
+            tbDebugPath.Text = My.Computer.FileSystem.SpecialDirectories.MyDocuments
             numMiniHeight.Value = 127
             numMiniWidth.Value = 180
             ' This must run after the defaults so saved values win, and before the link checks

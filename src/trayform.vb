@@ -66,9 +66,9 @@ Public Class trayform
         Main1.BringToFront()
         Main1.WindowState = FormWindowState.Normal
         Dim cursorScreen As Screen = Screen.FromPoint(Cursor.Position)
-        ' The position uses only the screen's width and height, not its origin; e.g. a 1920x1080
-        ' screen and an 800x600 window give (560, 240).
-        Main1.Location = New Point(((cursorScreen.Bounds.Width / 2) - ((Main1.Width) / 2)), ((cursorScreen.Bounds.Height / 2) - ((Main1.Height) / 2)))
+        ' The window is centred on the cursor's screen, measured from that screen's origin; e.g. a
+        ' 1920x1080 screen at (0, 0) and an 800x600 window give (560, 240).
+        Main1.Location = New Point(cursorScreen.Bounds.X + ((cursorScreen.Bounds.Width / 2) - ((Main1.Width) / 2)), cursorScreen.Bounds.Y + ((cursorScreen.Bounds.Height / 2) - ((Main1.Height) / 2)))
 
         Main1.BringToFront()
     End Sub
@@ -79,7 +79,7 @@ Public Class trayform
         mini.WindowState = FormWindowState.Normal
         Dim cursorScreen As Screen = Screen.FromPoint(Cursor.Position)
 
-        mini.Location = New Point(((cursorScreen.Bounds.Width / 2) - ((mini.Width) / 2)), ((cursorScreen.Bounds.Height / 2) - ((mini.Height) / 2)))
+        mini.Location = New Point(cursorScreen.Bounds.X + ((cursorScreen.Bounds.Width / 2) - ((mini.Width) / 2)), cursorScreen.Bounds.Y + ((cursorScreen.Bounds.Height / 2) - ((mini.Height) / 2)))
         mini.BringToFront()
     End Sub
 
@@ -89,7 +89,7 @@ Public Class trayform
         mini100.WindowState = FormWindowState.Normal
         Dim cursorScreen As Screen = Screen.FromPoint(Cursor.Position)
 
-        mini100.Location = New Point(((cursorScreen.Bounds.Width / 2) - ((mini100.Width) / 2)), ((cursorScreen.Bounds.Height / 2) - ((mini100.Height) / 2)))
+        mini100.Location = New Point(cursorScreen.Bounds.X + ((cursorScreen.Bounds.Width / 2) - ((mini100.Width) / 2)), cursorScreen.Bounds.Y + ((cursorScreen.Bounds.Height / 2) - ((mini100.Height) / 2)))
         mini100.BringToFront()
     End Sub
 End Class
