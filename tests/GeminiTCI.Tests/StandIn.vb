@@ -24,8 +24,7 @@ Public Class StandIn
     Private Shared ReadOnly rnd As New Random()
 
     ''' <summary>
-    ''' A free TCP and UDP port below 32768: the program keeps the amplifier's and the UDP output's
-    ''' port in a Short.
+    ''' A free TCP and UDP port below 32768: the program keeps the UDP output's port in a Short.
     ''' </summary>
     Public Shared Function FreePort() As Integer
         Do
