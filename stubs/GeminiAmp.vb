@@ -44,13 +44,14 @@ Public Class GeminiAmp
             line = line.Trim()
             Program.Print(line)
             Dim reply As String = Command(line)
-            If reply IsNot Nothing AndAlso pause > 0 Then
+            If reply Is Nothing Then Continue Do
+            If pause = 0 Then
+                Send(stream, line & vbLf & reply & vbLf)
+            Else
                 ' The answer line comes in a segment of its own.
                 Send(stream, line & vbLf)
                 Threading.Thread.Sleep(pause)
                 Send(stream, reply & vbLf)
-            ElseIf reply IsNot Nothing Then
-                Send(stream, line & vbLf & reply & vbLf)
             End If
         Loop
     End Sub

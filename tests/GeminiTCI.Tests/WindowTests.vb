@@ -134,19 +134,16 @@ Public Class WindowTests
                      u.Close()
                  End Sub)
         End Using
-        Using same As New VersionServer(Run(Function() Application.ProductVersion) & vbLf)
-            CheckFromAbout(same.Url)
-            Assert.True(WaitFor(Function() same.Requests = 1), "no request")
-            Threading.Thread.Sleep(500)
-            Assert.False(Run(Function() GeminiTCI.My.MyProject.Forms.updater.Visible))
-            Assert.True(NoMessageBox())
-        End Using
-        Using older As New VersionServer("0.9.9")
-            CheckFromAbout(older.Url)
-            Assert.True(WaitFor(Function() older.Requests = 1), "no request")
-            Threading.Thread.Sleep(500)
-            Assert.False(Run(Function() GeminiTCI.My.MyProject.Forms.updater.Visible))
-        End Using
+        ' The same version and an older one are no update.
+        For Each notNewer In {Run(Function() Application.ProductVersion) & vbLf, "0.9.9"}
+            Using server As New VersionServer(notNewer)
+                CheckFromAbout(server.Url)
+                Assert.True(WaitFor(Function() server.Requests = 1), "no request")
+                Threading.Thread.Sleep(500)
+                Assert.False(Run(Function() GeminiTCI.My.MyProject.Forms.updater.Visible))
+                Assert.True(NoMessageBox())
+            End Using
+        Next
         CheckFromAbout("http://127.0.0.1:" & StandIn.FreePort() & "/gmc-version.txt")
         Assert.StartsWith("Fehler beim Überprüfen der Version", Answer())
         Post(Sub() a.btnEnterCode.PerformClick())
