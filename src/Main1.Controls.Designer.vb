@@ -1,6 +1,56 @@
 Partial Class Main1
     Inherits System.Windows.Forms.Form
 
+    Friend WithEvents LblFreqFromRadio As Label
+    Friend WithEvents LabelTXRX As Label
+    Friend WithEvents LblConnState As Label
+    Friend WithEvents LabelDataReceivedAt As Label
+    Friend WithEvents receivedTxt As ListBox
+    Friend WithEvents Button1 As Button
+    Friend WithEvents lbGemini As RichTextBox
+    Friend WithEvents lblGeminiState As Label
+    Friend WithEvents lblLastQuery As Label
+    Friend WithEvents geminiErrors As RichTextBox
+    Friend WithEvents lblGeminiConnection As Label
+    Friend WithEvents BackgroundWorkerGemini As System.ComponentModel.BackgroundWorker
+    Friend WithEvents lblBandGemini As Label
+    Friend WithEvents btnPWRmin As Button
+    Friend WithEvents btnPWRHigh As Button
+    Friend WithEvents lblPowerOut As Label
+    Friend WithEvents lblPower As Label
+    Friend WithEvents btnStandby As Button
+    Friend WithEvents lblPowerOutPeak As Label
+    Friend WithEvents lblWriteRetries As Label
+    Friend WithEvents LblBandRadio As Label
+    Friend WithEvents btnPWRMedi As Button
+    Friend WithEvents LblRadioname As Label
+    Friend WithEvents Label5 As Label
+    Friend WithEvents LblTemp As Label
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label7 As Label
+    Friend WithEvents LblSWR As Label
+    Friend WithEvents Label8 As Label
+    Friend WithEvents lblAntenna As Label
+    Friend WithEvents btnAntA As Button
+    Friend WithEvents btnAntB As Button
+    Friend WithEvents btnAntC As Button
+    Friend WithEvents lblReconnects As Label
+    Friend WithEvents TimerTCIAlive As Timer
+    Friend WithEvents lblTCITimer As Label
+    Friend WithEvents TimerGeminiReconnect As Timer
+    Friend WithEvents lblCurrent As Label
+    Friend WithEvents Label9 As Label
+    Friend WithEvents Label10 As Label
+    Friend WithEvents pbPowerLevelFrame As PictureBox
+    Friend WithEvents TimerPeakHold As Timer
+    Friend WithEvents pbPowerPeak As PictureBox
+    Friend WithEvents LblPeakHold As Label
+    Friend WithEvents lblCurrentPeak As Label
+    Friend WithEvents LblRadioInterface As Label
+    Friend WithEvents LblGeminiModel As Label
+    Friend WithEvents Label15 As Label
+    Friend WithEvents Label16 As Label
+    Friend WithEvents MenuStrip1 As MenuStrip
     Friend WithEvents SettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents pbGemConnected As System.Windows.Forms.PictureBox
     Friend WithEvents pbGemDisconnected As System.Windows.Forms.PictureBox

@@ -1,4 +1,0 @@
-Partial Class setup
-    Inherits System.Windows.Forms.Form
-
-End Class
