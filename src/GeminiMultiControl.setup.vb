@@ -304,7 +304,7 @@ Partial Public Class setup
 
     End Function
 
-    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles btnClose.Click
+    Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
         Me.Close()
 
     End Sub
@@ -384,7 +384,7 @@ Partial Public Class setup
         End Try
     End Sub
 
-    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles pbSelectAudioRadio.Click
+    Private Sub pbSelectAudioRadio_Click(sender As Object, e As EventArgs) Handles pbSelectAudioRadio.Click
         Try
 
             ' Both sound pickers share OpenFileDialog1, so the filter and suggested name are set
@@ -400,7 +400,7 @@ Partial Public Class setup
         End Try
     End Sub
 
-    Private Sub PictureBox2_Click(sender As Object, e As EventArgs) Handles pbSelectAudioGemini.Click
+    Private Sub pbSelectAudioGemini_Click(sender As Object, e As EventArgs) Handles pbSelectAudioGemini.Click
         Try
             OpenFileDialog1.Filter = "Wave Files (*.wav)|*.wav"
             OpenFileDialog1.RestoreDirectory = True
@@ -426,7 +426,7 @@ Partial Public Class setup
 
     End Sub
 
-    Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles pbSelectDebugPath.Click
+    Private Sub pbSelectDebugPath_Click(sender As Object, e As EventArgs) Handles pbSelectDebugPath.Click
         Try
             FolderBrowserDialog1.SelectedPath = My.Computer.FileSystem.SpecialDirectories.MyDocuments
             FolderBrowserDialog1.Description = "Please select the folder for the debug files"

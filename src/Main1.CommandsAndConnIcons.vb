@@ -142,7 +142,7 @@ Partial Public Class Main1
         End Try
     End Sub
 
-    Private Sub Button12_Click_1(sender As Object, e As EventArgs) Handles btnAntA.Click
+    Private Sub btnAntA_Click(sender As Object, e As EventArgs) Handles btnAntA.Click
         Try
             If debug Then
                 appLogger.writeDebug("Main1: Button 'Antenna A' clicked", 0)
@@ -183,7 +183,7 @@ Partial Public Class Main1
 
     Public timerPeakHoldTicks As Short
 
-    Private Sub TCITimer_Tick(sender As Object, e As EventArgs) Handles TimerTCIAlive.Tick
+    Private Sub TimerTCIAlive_Tick(sender As Object, e As EventArgs) Handles TimerTCIAlive.Tick
         Try
             ' Counts timer ticks. The alive check runs on every second tick, and then the counter
             ' starts again at 0.
@@ -568,7 +568,7 @@ Partial Public Class Main1
         Click_pbGemConnected()
     End Sub
 
-    Private Sub TimerTCIFlash_Tick(sender As Object, e As EventArgs) Handles TimerRadioConnFlash.Tick
+    Private Sub TimerRadioConnFlash_Tick(sender As Object, e As EventArgs) Handles TimerRadioConnFlash.Tick
         Try
             ' Blinking stops once the state flag of the active link type is True. Omnirig, None
             ' and unknown types never stop it here; for Omnirig, drawOmnirigConnIcons(True) stops

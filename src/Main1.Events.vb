@@ -442,7 +442,7 @@ Partial Public Class Main1
         If mini100Enabled Then mini100.LblState.Text = lblGeminiState.Text
     End Sub
 
-    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles pbStateRun.Click
+    Private Sub pbStateRun_Click(sender As Object, e As EventArgs) Handles pbStateRun.Click
         Try
             ' The icons swap only after switchStandby returns. If it throws, the icons keep the
             ' old state and the error is logged.

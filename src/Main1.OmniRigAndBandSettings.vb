@@ -342,7 +342,7 @@ Partial Public Class Main1
         End Try
     End Sub
 
-    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles btnRun.Click
+    Private Sub btnRun_Click(sender As Object, e As EventArgs) Handles btnRun.Click
         Try
             If debug = True Then appLogger.writeDebug("Main1: Button 'Run' clicked")
             switchStandby("run")
@@ -484,7 +484,7 @@ Partial Public Class Main1
         End Select
     End Function
 
-    Private Sub Button10_Click(sender As Object, e As EventArgs) Handles btnPWRmin.Click
+    Private Sub btnPWRmin_Click(sender As Object, e As EventArgs) Handles btnPWRmin.Click
         Try
             If debug = True Then appLogger.writeDebug("Main1: Button 'Power min' clicked")
             switchPower("min")                                                  ' switch power low
@@ -493,7 +493,7 @@ Partial Public Class Main1
         End Try
     End Sub
 
-    Private Sub Button11_Click(sender As Object, e As EventArgs) Handles btnPWRHigh.Click
+    Private Sub btnPWRHigh_Click(sender As Object, e As EventArgs) Handles btnPWRHigh.Click
         Try
             If debug = True Then appLogger.writeDebug("Main1: Button 'Power max' clicked")
             switchPower("max")                                                          ' switch power full
@@ -502,7 +502,7 @@ Partial Public Class Main1
         End Try
     End Sub
 
-    Private Sub Button12_Click(sender As Object, e As EventArgs) Handles btnStandby.Click
+    Private Sub btnStandby_Click(sender As Object, e As EventArgs) Handles btnStandby.Click
         Try
             If debug = True Then appLogger.writeDebug("Main1: Button 'Standby' clicked")
             switchStandby("standby")                                                          ' switch to standby
@@ -511,7 +511,7 @@ Partial Public Class Main1
         End Try
     End Sub
 
-    Private Sub Button9_Click_1(sender As Object, e As EventArgs) Handles btnPWRMedi.Click
+    Private Sub btnPWRMedi_Click(sender As Object, e As EventArgs) Handles btnPWRMedi.Click
         Try
             If debug = True Then appLogger.writeDebug("Main1: Button 'Power med' clicked")
             switchPower("med")                                                          ' switch power medium

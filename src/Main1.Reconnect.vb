@@ -109,7 +109,7 @@ Partial Public Class Main1
     End Sub
 
 
-    Private Async Sub lbTrip_Click(sender As Object, e As EventArgs) Handles lblTrip.Click
+    Private Async Sub lblTrip_Click(sender As Object, e As EventArgs) Handles lblTrip.Click
         Try
             Await Gemini.writeTCP("T", False, "T")  'Reset track (trip) to 0
             ' The label is hidden only when writeTCP completes. If it throws, the label stays

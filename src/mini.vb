@@ -16,7 +16,7 @@ Public Class mini
     Dim originalSize As Size
     Dim originalMousePosition As Point
 
-    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseDown, pbMove.MouseDown
+    Private Sub mini_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseDown, pbMove.MouseDown
         If e.Button = MouseButtons.Left Then
             ' The control under the cursor holds the mouse capture after MouseDown, so it is
             ' released first to let the system move loop take over.
@@ -449,7 +449,7 @@ Public Class mini
     End Sub
 
     Private Sub mini_ResizeEnd(sender As Object, e As EventArgs) Handles Me.ResizeEnd
-        ' ResizeEnd is raised when a system move loop ends, so dragging via Form1_MouseDown also
+        ' ResizeEnd is raised when a system move loop ends, so dragging via mini_MouseDown also
         ' saves the position here.
         Main1.SavePosition(Me, "GeminiMultiControl")
     End Sub

@@ -43,7 +43,7 @@ Partial Public Class setup
         numTempHigh.Value = 65
     End Sub
 
-    Private Async Sub Button3_Click(sender As Object, e As EventArgs) Handles btnSaveAndClose.Click
+    Private Async Sub btnSaveAndClose_Click(sender As Object, e As EventArgs) Handles btnSaveAndClose.Click
         ' If saving fails, nothing else happens and the window stays open.
         If saveSettings() Then
             ' Only a fresh switch to OmniRig shows the notice; that branch skips reconnecting and

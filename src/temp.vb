@@ -20,7 +20,7 @@ Public Class temp
     Dim startTimeChart As DateTime
     Dim histMinutesTimespanAll As TimeSpan
     Dim rawTemperatures As New List(Of Double)
-    Private Sub Form2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub temp_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         DarkModeHelper.UseImmersiveDarkMode(Me.Handle, True)
         'Places this window
         Main1.appLogger.writeDebug("Temp: Restore position and size", 0)
@@ -296,7 +296,7 @@ Public Class temp
         Chart1.Update()
 
     End Sub
-    Private Sub Form1_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
+    Private Sub temp_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
         ' RestorePosition in Load raises Move/Resize; initOK stops those from saving before the
         ' form is set up.
         If initOK = True Then
@@ -308,7 +308,7 @@ Public Class temp
         End If
 
     End Sub
-    Private Sub Form1_Move(sender As Object, e As EventArgs) Handles MyBase.Move
+    Private Sub temp_Move(sender As Object, e As EventArgs) Handles MyBase.Move
         If initOK = True Then
             Main1.SavePosition(Me, "GeminiMultiControl")
         End If

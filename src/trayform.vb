@@ -73,7 +73,7 @@ Public Class trayform
         Main1.BringToFront()
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItemCenterMini.Click
+    Private Sub ToolStripMenuItemCenterMini_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItemCenterMini.Click
         mini.Visible = True
         mini.BringToFront()
         mini.WindowState = FormWindowState.Normal
