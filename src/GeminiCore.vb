@@ -50,41 +50,41 @@ Public Class GeminiCore
             Dim updIntv As String = GetSetting("GeminiMultiControl", "Gemini-TCP", "UpdateIntervall", "")
             If updIntv = "" Then
                 updateIntervall = 100
-                Main1.appLogger.writeDebug("Gemini: connect: initTimeouts: No value 'UpdateIntervall' from settings, using default (100 ms)", DebugLevel.Level_0)
+                Main1.appLogger.writeDebug("Gemini: connect: initTimeouts: No value 'UpdateIntervall' from settings, using default (100 ms)", LogLevel.Debug)
             Else
                 updateIntervall = CInt(updIntv)
                 If updateIntervall < 50 Then updateIntervall = 50
             End If
             If connect_timeout = "" Then
                 gemTCPconnectTO = 500
-                Main1.appLogger.writeDebug("Gemini: connect: initTimeouts: No value 'ConnectTimeout' from settings, using default (500 ms)", DebugLevel.Level_0)
+                Main1.appLogger.writeDebug("Gemini: connect: initTimeouts: No value 'ConnectTimeout' from settings, using default (500 ms)", LogLevel.Debug)
             Else
                 gemTCPconnectTO = CInt(connect_timeout)
                 If gemTCPconnectTO < 500 Then gemTCPconnectTO = 500
             End If
             If read_timeout = "" Then
                 gemTCPreadTO = 1000
-                Main1.appLogger.writeDebug("Gemini: connect: initTimeouts: No value 'ReadTimeout' from settings, using default (500 ms)", DebugLevel.Level_0)
+                Main1.appLogger.writeDebug("Gemini: connect: initTimeouts: No value 'ReadTimeout' from settings, using default (500 ms)", LogLevel.Debug)
             Else
                 gemTCPreadTO = CInt(read_timeout)
                 If gemTCPreadTO < 1000 Then gemTCPreadTO = 1000
             End If
             If send_timeout = "" Then
                 gemTCPsendTO = 500
-                Main1.appLogger.writeDebug("Gemini: connect: initTimeouts: No value 'SendTimeout' from settings, using default (500 ms)", DebugLevel.Level_0)
+                Main1.appLogger.writeDebug("Gemini: connect: initTimeouts: No value 'SendTimeout' from settings, using default (500 ms)", LogLevel.Debug)
             Else
                 gemTCPsendTO = CInt(send_timeout)
                 If gemTCPsendTO < 500 Then gemTCPsendTO = 500
             End If
             If read_delay = "" Then
                 gemTCPreadDelay = 100
-                Main1.appLogger.writeDebug("Gemini: connect-initTimeouts. No value 'ReadDelay' from settings, using default (100 ms)", DebugLevel.Level_0)
+                Main1.appLogger.writeDebug("Gemini: connect-initTimeouts. No value 'ReadDelay' from settings, using default (100 ms)", LogLevel.Debug)
             Else
                 ' Clamped to 50–500 ms. Example: "20" → 50, "800" → 500, "120" → 120.
                 gemTCPreadDelay = Math.Max(50, Math.Min(500, CInt(read_delay)))
             End If
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Gemini: initTimouts - EXCEPTION", DebugLevel.Level_2)
+            Main1.appLogger.writeDebug("Gemini: initTimouts - EXCEPTION", LogLevel.Error)
         End Try
     End Sub
     Private isConnecting As Boolean = False
@@ -118,10 +118,10 @@ Public Class GeminiCore
     ''' </summary>
     Public Async Function connect(ip As String, port As Integer, timeoutMSec As Integer) As Task
         If isConnecting Then
-            Main1.appLogger.writeDebug("Gemini: connect: already connecting, skipping", DebugLevel.Level_0)
+            Main1.appLogger.writeDebug("Gemini: connect: already connecting, skipping", LogLevel.Debug)
             Exit Function
         End If
-        Main1.appLogger.writeDebug("Gemini: connect: connecting now", DebugLevel.Level_0)
+        Main1.appLogger.writeDebug("Gemini: connect: connecting now", LogLevel.Debug)
         isConnecting = True
         Try
             ' The setting fields are read only when this object is created. Example: "Beam" →
@@ -129,18 +129,18 @@ Public Class GeminiCore
             If antANameSetting = "" Then antAName = "A" Else antAName = antANameSetting + " (A)"
             If antBNameSetting = "" Then antBName = "B" Else antBName = antBNameSetting + " (B)"
             If antCNameSetting = "" Then antCName = "C" Else antCName = antCNameSetting + " (C)"
-            Main1.appLogger.writeDebug("Gemini: connect: antenna names read & set in GUI", DebugLevel.Level_0)
+            Main1.appLogger.writeDebug("Gemini: connect: antenna names read & set in GUI", LogLevel.Debug)
             ' A user-initiated close also stops the reconnect timer, so no new attempt is
             ' scheduled.
             If connectionClosedByUser = True Then
-                Main1.appLogger.writeDebug("Gemini: connect: connection closed by User...exiting", DebugLevel.Level_0)
+                Main1.appLogger.writeDebug("Gemini: connect: connection closed by User...exiting", LogLevel.Debug)
                 Main1.drawGeminiConnIcons(False, "NOT CONNECTED", False)
                 If Main1.TimerGeminiReconnect.Enabled = True Then Main1.TimerGeminiReconnect.Stop()
                 Exit Function
             End If
             ' fortfahren mit normalem Verbindungsaufbau...
-            Main1.appLogger.writeDebug("Gemini: connect: connection NOT closed by User...continue", DebugLevel.Level_0)
-            Main1.appLogger.writeDebug("Gemini: connect: creating & connecting tcpclient", DebugLevel.Level_0)
+            Main1.appLogger.writeDebug("Gemini: connect: connection NOT closed by User...continue", LogLevel.Debug)
+            Main1.appLogger.writeDebug("Gemini: connect: creating & connecting tcpclient", LogLevel.Debug)
             socketexception = Nothing
             IsConnectionSuccessful = False
             TimeoutObject.Reset()
@@ -153,34 +153,34 @@ Public Class GeminiCore
             Dim completedTask = Await Task.WhenAny(connectTask, timeoutTask)
             ' A refused or failed connect ends the attempt the same way as the timeout.
             If completedTask Is timeoutTask OrElse Not tcpClient.Connected Then
-                Main1.appLogger.writeDebug("Gemini: connect: TIMEOUT or not connected", DebugLevel.Level_2)
+                Main1.appLogger.writeDebug("Gemini: connect: TIMEOUT or not connected", LogLevel.Error)
                 SafeCloseTcpClient()
                 ' The pending connect task is not awaited or cancelled. Its client has already
                 ' been closed above.
-                If Not connectTask.IsCompleted Then Main1.appLogger.writeDebug("Gemini: connect: connectTask still running after timeout – will ignore", DebugLevel.Level_0)
+                If Not connectTask.IsCompleted Then Main1.appLogger.writeDebug("Gemini: connect: connectTask still running after timeout – will ignore", LogLevel.Debug)
                 ' This second wait makes a timed-out attempt take about twice timeoutMSec before
                 ' the reconnect timer is armed.
                 Await Task.Delay(timeoutMSec)
                 If Not Main1.TimerGeminiReconnect.Enabled And connectionClosedByUser = False Then Main1.TimerGeminiReconnect.Start()
-                Main1.appLogger.writeDebug("Gemini: connect: Timeout. Starting TimerGeminiReconnect and exit.", DebugLevel.Level_2)
+                Main1.appLogger.writeDebug("Gemini: connect: Timeout. Starting TimerGeminiReconnect and exit.", LogLevel.Error)
                 Exit Function
             End If
             ' IsConnectionSuccessful is only informational here; login decides success.
             If tcpClient.Connected Then
                 IsConnectionSuccessful = True
-                Main1.appLogger.writeDebug("Gemini: connect: tcpclient connected", DebugLevel.Level_1)
+                Main1.appLogger.writeDebug("Gemini: connect: tcpclient connected", LogLevel.Info)
             End If
             geminiAlive = True        '2025-06-12 set to true, so "login" can send/receory data
             ReconnectAttempts = 0
             Dim retVal = Await login()
             If retVal = False Then
                 geminiAlive = False
-                Main1.appLogger.writeDebug("Gemini: connect: login failed", DebugLevel.Level_2)
+                Main1.appLogger.writeDebug("Gemini: connect: login failed", LogLevel.Error)
                 Await closeConnection()           'close might not be neccessary, but maybe some UDPsend is running in background
                 If Not Main1.TimerGeminiReconnect.Enabled Then Main1.TimerGeminiReconnect.Start()
                 Exit Function
             End If
-            Main1.appLogger.writeDebug("Gemini: connect: login OK", DebugLevel.Level_1)
+            Main1.appLogger.writeDebug("Gemini: connect: login OK", LogLevel.Info)
             ' The radio's band that arrived before the log-on.
             If Main1.RadioBand <> "" Then Main1.switchBand(Main1.RadioBand)
             'clear buffer & cancel any not executed tasks
@@ -199,10 +199,10 @@ Public Class GeminiCore
                         Main1.extCmdBufferTime = New DateTime
                     End If
                 Catch ex As Exception
-                    Main1.appLogger.writeDebug("Gemini: EXCEPTION processing external args: " + ex.Message, DebugLevel.Level_2)
+                    Main1.appLogger.writeDebug("Gemini: EXCEPTION processing external args: " + ex.Message, LogLevel.Error)
                 End Try
             End If
-            Main1.appLogger.writeDebug("Gemini: connect: login OK - start Listener", DebugLevel.Level_0)
+            Main1.appLogger.writeDebug("Gemini: connect: login OK - start Listener", LogLevel.Debug)
             Main1.drawGeminiConnIcons(True, "CONNECTED", False)
             ' A state of "1" marks that a connection has succeeded once. Later drops then show
             ' RECONNECTING instead of CONNECTING.
@@ -213,7 +213,7 @@ Public Class GeminiCore
             Await StartListen()
         Catch ex As Exception
             socketexception = ex
-            Main1.appLogger.writeDebug("Gemini: connect: EXCEPTION: " + ex.Message, DebugLevel.Level_2)
+            Main1.appLogger.writeDebug("Gemini: connect: EXCEPTION: " + ex.Message, LogLevel.Error)
             SafeCloseTcpClient()
         Finally
             isConnecting = False
@@ -224,7 +224,7 @@ Public Class GeminiCore
     ''' </summary>
     Public Async Function login() As Task(Of Boolean)
         Dim readBytes As Int32 = 0
-        Main1.appLogger.writeDebug("Gemini:login start & sending password", DebugLevel.Level_0)
+        Main1.appLogger.writeDebug("Gemini:login start & sending password", LogLevel.Debug)
         Dim writeBytes = Encoding.ASCII.GetBytes("1234" + vbLf)   'Translate the passed message into ASCII and store it as a Byte array.
         Dim max_write_try As Integer = 3
         Dim try_counter As Integer = 0
@@ -232,14 +232,14 @@ Public Class GeminiCore
             Try
                 networkStream = tcpClient.GetStream()
                 If networkStream.CanWrite Then
-                    Main1.appLogger.writeDebug("Gemini:login: networkStream can write (try " + (try_counter + 1).ToString + ")", DebugLevel.Level_0)
+                    Main1.appLogger.writeDebug("Gemini:login: networkStream can write (try " + (try_counter + 1).ToString + ")", LogLevel.Debug)
                     Await networkStream.WriteAsync(writeBytes, 0, writeBytes.Length)
                     Exit Do
                 Else
-                    Main1.appLogger.writeDebug("Gemini:login: networkStream cannot write (try " + (try_counter + 1).ToString + ")", DebugLevel.Level_2)
+                    Main1.appLogger.writeDebug("Gemini:login: networkStream cannot write (try " + (try_counter + 1).ToString + ")", LogLevel.Error)
                 End If
             Catch ex As Exception
-                Main1.appLogger.writeDebug("Gemini: login WriteAsync EXCEPTION (try " + (try_counter + 1).ToString + "): " + ex.Message, DebugLevel.Level_2)
+                Main1.appLogger.writeDebug("Gemini: login WriteAsync EXCEPTION (try " + (try_counter + 1).ToString + "): " + ex.Message, LogLevel.Error)
             End Try
             try_counter += 1
             If try_counter < max_write_try Then Await Task.Delay(1000)
@@ -247,7 +247,7 @@ Public Class GeminiCore
         ' try_counter reaches max_write_try only when all three writes failed, because a
         ' successful write leaves the loop early.
         If try_counter >= max_write_try Then
-            Main1.appLogger.writeDebug("Gemini: login - max write retries reached. Login not successful.", DebugLevel.Level_2)
+            Main1.appLogger.writeDebug("Gemini: login - max write retries reached. Login not successful.", LogLevel.Error)
             Return False
         End If
         ' redim our buffer to the length of the Byte array 
@@ -258,7 +258,7 @@ Public Class GeminiCore
             Await Task.Delay(gemTCPreadDelay)
             readBytes = Await networkStream.ReadAsync(writeBytes, 0, writeBytes.Length) 'Do an asynchronous read from the network stream
             Dim returnStr As String = Encoding.ASCII.GetString(writeBytes, 0, readBytes)  'Get the returned data back as a string
-            Main1.appLogger.writeDebug("Gemini: login: received data: " + returnStr, DebugLevel.Level_1)
+            Main1.appLogger.writeDebug("Gemini: login: received data: " + returnStr, LogLevel.Info)
 
             ' Extract firmware from login response
             If returnStr.Contains("DxShop Gemini") Then
@@ -269,14 +269,14 @@ Public Class GeminiCore
                     Dim firmwarePart As String = returnStr.Substring(startPos + 1, endPos - startPos - 1)
                     ' firmwarePart should now contain just the version number
                     Main1.firmware = firmwarePart
-                    Main1.appLogger.writeDebug("Gemini: login: extracted firmware: " + firmwarePart, DebugLevel.Level_0)
+                    Main1.appLogger.writeDebug("Gemini: login: extracted firmware: " + firmwarePart, LogLevel.Debug)
                 End If
                 Return True
             Else
                 Return False
             End If
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Gemini: login: exception on read stream: " + ex.Message, DebugLevel.Level_2)
+            Main1.appLogger.writeDebug("Gemini: login: exception on read stream: " + ex.Message, LogLevel.Error)
             Return False
         End Try
     End Function
@@ -287,10 +287,10 @@ Public Class GeminiCore
     ''' </summary>
     ''' <remarks></remarks>
     Public Async Function readFirmware() As Task
-        Main1.appLogger.writeDebug("Gemini: readFirmware...", DebugLevel.Level_0)
+        Main1.appLogger.writeDebug("Gemini: readFirmware...", LogLevel.Debug)
         Try
             returndata = Await Main1.Gemini.writeTCP("Z", True, "Z")
-            Main1.appLogger.writeDebug("Gemini: readFirmware: raw returndata = [" + returndata + "]", DebugLevel.Level_0)
+            Main1.appLogger.writeDebug("Gemini: readFirmware: raw returndata = [" + returndata + "]", LogLevel.Debug)
             Dim firmware As String = "unknown"
             Dim field As String
             If returndata.Length > 10 AndAlso InStr(returndata, "@Version") > 0 Then
@@ -300,9 +300,9 @@ Public Class GeminiCore
                 Next
             End If
             Main1.firmware = firmware
-            Main1.appLogger.writeDebug("Gemini: readFirmware: " + firmware, DebugLevel.Level_1)
+            Main1.appLogger.writeDebug("Gemini: readFirmware: " + firmware, LogLevel.Info)
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Gemini: readFirmware: " + ex.Message, DebugLevel.Level_2)
+            Main1.appLogger.writeDebug("Gemini: readFirmware: " + ex.Message, LogLevel.Error)
         End Try
     End Function
 
@@ -313,28 +313,28 @@ Public Class GeminiCore
     Public Async Function OpenConnection() As Task
         Try
             Dim IPStr, PortStr As String
-            Main1.appLogger.writeDebug("Gemini: openConnection", DebugLevel.Level_0)
+            Main1.appLogger.writeDebug("Gemini: openConnection", LogLevel.Debug)
             If connectionClosedByUser = True Then
-                Main1.appLogger.writeDebug("Gemini: openConnection: connection closed by user...exiting", DebugLevel.Level_0)
+                Main1.appLogger.writeDebug("Gemini: openConnection: connection closed by user...exiting", LogLevel.Debug)
                 If Main1.TimerGeminiFlash.Enabled = True Then Main1.TimerGeminiFlash.Stop()
                 Main1.drawGeminiConnIcons(False, "NOT CONNECTED", False)
                 Exit Function
             Else
-                Main1.appLogger.writeDebug("Gemini: openConnection: connection NOT closed by user...continue", DebugLevel.Level_0)
+                Main1.appLogger.writeDebug("Gemini: openConnection: connection NOT closed by user...continue", LogLevel.Debug)
                 IPStr = GetSetting("GeminiMultiControl", "Amplifier", "GeminiAddress", "")
                 PortStr = GetSetting("GeminiMultiControl", "Amplifier", "GeminiPort", "")
-                Main1.appLogger.writeDebug("Gemini: openConnection: ip=" + IPStr + " port=" + PortStr, DebugLevel.Level_0)
+                Main1.appLogger.writeDebug("Gemini: openConnection: ip=" + IPStr + " port=" + PortStr, LogLevel.Debug)
                 If IPStr = "" OrElse PortStr = "" Then
                     MsgBox("Please check IP-Address and port for Gemini in Setup!")
                     Exit Function
                 End If
                 ' A non-numeric port throws, which the catch below logs, and connect is not called.
                 portnr = CInt(PortStr)
-                Main1.appLogger.writeDebug("Gemini: openConnection: call connect()", DebugLevel.Level_0)
+                Main1.appLogger.writeDebug("Gemini: openConnection: call connect()", LogLevel.Debug)
                 Await connect(IPStr, portnr, gemTCPconnectTO)
             End If
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Gemini: OpenConnection - EXCEPTION: " + ex.Message, DebugLevel.Level_2)
+            Main1.appLogger.writeDebug("Gemini: OpenConnection - EXCEPTION: " + ex.Message, LogLevel.Error)
         End Try
     End Function
     ''' <summary>
@@ -355,7 +355,7 @@ Public Class GeminiCore
             Dim tempPT As Integer
             Dim intSWR As Double
             Dim current, currentpeak, strTemp, PWR, PEAK As String
-            Main1.appLogger.writeDebug("Gemini: Listener started", DebugLevel.Level_1)
+            Main1.appLogger.writeDebug("Gemini: Listener started", LogLevel.Info)
             ' Sets en-US culture so that the CDbl and CInt calls below read '.' as the decimal
             ' separator.
             System.Threading.Thread.CurrentThread.CurrentCulture = New CultureInfo("en-us")
@@ -363,16 +363,16 @@ Public Class GeminiCore
                 Await Task.Delay(updateIntervall)
                 If geminiAlive = False Then
                     If connectionClosedByUser = True Then
-                        Main1.appLogger.writeDebug("Gemini: Listener: geminiAlive is false, exit Listener", DebugLevel.Level_0)
+                        Main1.appLogger.writeDebug("Gemini: Listener: geminiAlive is false, exit Listener", LogLevel.Debug)
                     Else
-                        Main1.appLogger.writeDebug("Gemini: Listener: geminiAlive is false, exit Listener. start TimerGeminiReconnect", DebugLevel.Level_0)
+                        Main1.appLogger.writeDebug("Gemini: Listener: geminiAlive is false, exit Listener. start TimerGeminiReconnect", LogLevel.Debug)
                         If Main1.TimerGeminiReconnect.Enabled = False And connectionClosedByUser = False Then Main1.TimerGeminiReconnect.Start()
                     End If
                     Exit Function                                       'exit
                 End If
                 returndata = Await writeTCP("S", True, "S")
                 If returndata = "ERROR" OrElse returndata = "" Then                   'Problem with Gemini
-                    Main1.appLogger.writeDebug("Gemini: Listener: bad returndata for 'S'. exit listener. starting TimerGeminiReconnect", DebugLevel.Level_2)
+                    Main1.appLogger.writeDebug("Gemini: Listener: bad returndata for 'S'. exit listener. starting TimerGeminiReconnect", LogLevel.Error)
                     Main1.lbGemini.Text = "no data from listener"
                     geminiAlive = False                       'stop toggeling this bit
                     If connectionClosedByUser = False Then
@@ -419,7 +419,7 @@ Public Class GeminiCore
                 ' statusOld is empty on the first pass, so a restart during transmit does not
                 ' count as a change.
                 If statusNew <> statusOld And statusOld <> "" Then      'only appear on change Rx->TX, not if program restarted
-                    Main1.appLogger.writeDebug("Gemini (READ): Status is: " + statusNew, DebugLevel.Level_0)
+                    Main1.appLogger.writeDebug("Gemini (READ): Status is: " + statusNew, LogLevel.Debug)
                     If Me.showLastPeak = "True" Then
                         If statusNew = "Transmit" Then
                             Main1.LblPeakHold.Visible = True
@@ -467,7 +467,7 @@ Public Class GeminiCore
                 Main1.lblBandGemini.Text = GeminiInterface.gem.band
                 Main1.GeminiBand = GeminiInterface.gem.band
                 If bandOld <> GeminiInterface.gem.band AndAlso bandOld <> "" Then
-                    Main1.appLogger.writeDebug("Gemini (READ): Band is: " + GeminiInterface.gem.band, DebugLevel.Level_0)
+                    Main1.appLogger.writeDebug("Gemini (READ): Band is: " + GeminiInterface.gem.band, LogLevel.Debug)
                 End If
                 bandOld = GeminiInterface.gem.band
                 'power, swr, temp--------------------------------------------------------------------------
@@ -554,7 +554,7 @@ Public Class GeminiCore
                 If Main1.mini100Enabled = True Then mini100.LblAnt.Text = "Ant: " + Antenna
                 If AntennaOld <> Antenna Then
                     If AntennaOld <> "" Then
-                        Main1.appLogger.writeDebug("Gemini (READ): Ant port is: " + Antenna, DebugLevel.Level_0)
+                        Main1.appLogger.writeDebug("Gemini (READ): Ant port is: " + Antenna, LogLevel.Debug)
                     End If
                     AntennaOld = Antenna
                 End If
@@ -568,7 +568,7 @@ Public Class GeminiCore
                 ' comes back.
                 PWR = ""
                 If returndata = "ERROR" OrElse returndata = "" Then                   'Problem with Gemini
-                    Main1.appLogger.writeDebug("Gemini: Listener: bad returndata for 'P'. exit listener. Starting TimerGeminiReconnect", DebugLevel.Level_2)
+                    Main1.appLogger.writeDebug("Gemini: Listener: bad returndata for 'P'. exit listener. Starting TimerGeminiReconnect", LogLevel.Error)
                     Main1.lbGemini.Text = "no data from listener"
                     geminiAlive = False                       'stop toggeling this bit
                     If connectionClosedByUser = False Then
@@ -600,7 +600,7 @@ Public Class GeminiCore
                     End Select
                     If pwrOld <> PWR Then
                         If pwrOld <> "" Then
-                            Main1.appLogger.writeDebug("Gemini (READ): PWR state is: " + GeminiInterface.gem.powersetting, DebugLevel.Level_0)
+                            Main1.appLogger.writeDebug("Gemini (READ): PWR state is: " + GeminiInterface.gem.powersetting, LogLevel.Debug)
                         End If
                         pwrOld = PWR
                     End If
@@ -632,7 +632,7 @@ Public Class GeminiCore
                     Try
                         UDPSend.sendTxt(getJSON.getJSONObj(GeminiInterface.gem))
                     Catch ex As Exception
-                        Main1.appLogger.writeDebug("Gemini: StartListen getJson/sendJson EXCEPTION msg=" + ex.Message, DebugLevel.Level_2)
+                        Main1.appLogger.writeDebug("Gemini: StartListen getJson/sendJson EXCEPTION msg=" + ex.Message, LogLevel.Error)
                         ' One failed JSON or UDP send turns forwarding off. Nothing here turns it
                         ' back on.
                         Main1.UDPSendActive = False
@@ -640,8 +640,8 @@ Public Class GeminiCore
                 End If
             Loop
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Gemini: StartListen - EXCEPTION msg=" + ex.Message, DebugLevel.Level_2)
-            Main1.appLogger.writeDebug("Gemini: StartListen: Exception. starting TimerGeminiReconnect", DebugLevel.Level_1)
+            Main1.appLogger.writeDebug("Gemini: StartListen - EXCEPTION msg=" + ex.Message, LogLevel.Error)
+            Main1.appLogger.writeDebug("Gemini: StartListen: Exception. starting TimerGeminiReconnect", LogLevel.Info)
             geminiAlive = False
             If connectionClosedByUser = False Then
                 If Main1.previousGeminiState = "1" Then Main1.drawGeminiConnIcons(False, "RECONNECTING", True) Else Main1.drawGeminiConnIcons(False, "CONNECTING", True)
@@ -657,48 +657,48 @@ Public Class GeminiCore
     ''' its own Try, so one failure does not skip the rest.
     ''' </summary>
     Public Async Function closeConnection() As Task
-        Main1.appLogger.writeDebug("Gemini: closeConnection, set geminiAlive to false", DebugLevel.Level_0)
+        Main1.appLogger.writeDebug("Gemini: closeConnection, set geminiAlive to false", LogLevel.Debug)
         geminiAlive = False                       ' stop subs to read+write
         Try
             If tcpClient?.Client IsNot Nothing Then
                 tcpClient.Client.Disconnect(False)
-                Main1.appLogger.writeDebug("Gemini: closeConnection. tcpClient.Client disconnected", DebugLevel.Level_0)
+                Main1.appLogger.writeDebug("Gemini: closeConnection. tcpClient.Client disconnected", LogLevel.Debug)
             End If
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Gemini: EXCEPTION in closeConnection() TCPClient.client.disconnect: " + ex.Message, DebugLevel.Level_2)
+            Main1.appLogger.writeDebug("Gemini: EXCEPTION in closeConnection() TCPClient.client.disconnect: " + ex.Message, LogLevel.Error)
         End Try
         Try
             If tcpClient?.Client IsNot Nothing Then
                 tcpClient.Client.Close()
-                Main1.appLogger.writeDebug("Gemini: closeConnection. tcpClient.Client closed", DebugLevel.Level_0)
+                Main1.appLogger.writeDebug("Gemini: closeConnection. tcpClient.Client closed", LogLevel.Debug)
             End If
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Gemini: EXCEPTION in closeConnection() TCPClient.client.close: " + ex.Message, DebugLevel.Level_2)
+            Main1.appLogger.writeDebug("Gemini: EXCEPTION in closeConnection() TCPClient.client.close: " + ex.Message, LogLevel.Error)
         End Try
         Try
             ' GetStream throws when the client is not connected, hence the Connected check.
             If tcpClient IsNot Nothing AndAlso tcpClient.Connected Then
                 tcpClient.GetStream().Close()
-                Main1.appLogger.writeDebug("Gemini: closeConnection. tcpClient.GetStream closed", DebugLevel.Level_0)
+                Main1.appLogger.writeDebug("Gemini: closeConnection. tcpClient.GetStream closed", LogLevel.Debug)
             End If
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Gemini: EXCEPTION in closeConnection() GetStream.Close: " + ex.Message, DebugLevel.Level_2)
+            Main1.appLogger.writeDebug("Gemini: EXCEPTION in closeConnection() GetStream.Close: " + ex.Message, LogLevel.Error)
         End Try
         Try
             tcpClient?.Close()
-            Main1.appLogger.writeDebug("Gemini: closeConnection. tcpClient closed", DebugLevel.Level_0)
+            Main1.appLogger.writeDebug("Gemini: closeConnection. tcpClient closed", LogLevel.Debug)
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Gemini: EXCEPTION in closeConnection() tcpClient.close: " + ex.Message, DebugLevel.Level_2)
+            Main1.appLogger.writeDebug("Gemini: EXCEPTION in closeConnection() tcpClient.close: " + ex.Message, LogLevel.Error)
         End Try
         Try
             tcpClient?.Dispose()
-            Main1.appLogger.writeDebug("Gemini: closeConnection. tcpClient disposed", DebugLevel.Level_0)
+            Main1.appLogger.writeDebug("Gemini: closeConnection. tcpClient disposed", LogLevel.Debug)
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Gemini: EXCEPTION in closeConnection() TCPClient.Dispose: " + ex.Message, DebugLevel.Level_2)
+            Main1.appLogger.writeDebug("Gemini: EXCEPTION in closeConnection() TCPClient.Dispose: " + ex.Message, LogLevel.Error)
         End Try
         ' With tcpClient Nothing, later writeTCP calls return "ERROR" at once.
         tcpClient = Nothing
-        Main1.appLogger.writeDebug("Gemini: closeConnection: closed", DebugLevel.Level_1)
+        Main1.appLogger.writeDebug("Gemini: closeConnection: closed", LogLevel.Info)
         Main1.drawGeminiConnIcons(False, "NOT CONNECTED", False)
         Await Task.Delay(50)
     End Function
@@ -710,12 +710,12 @@ Public Class GeminiCore
     Public Async Function writeTCP(catStr As String, Optional read As Boolean = False, Optional readSuffix As String = "") As Task(Of String)
         If tcpClient Is Nothing Then
             geminiAlive = False
-            Main1.appLogger.writeDebug("Gemini: writeTCP: set geminiAlive to false, tcpClient nothing", DebugLevel.Level_2)
+            Main1.appLogger.writeDebug("Gemini: writeTCP: set geminiAlive to false, tcpClient nothing", LogLevel.Error)
             Return "ERROR"
         End If
         If tcpClient.Client Is Nothing Then
             geminiAlive = False
-            Main1.appLogger.writeDebug("Gemini: writeTCP: set geminiAlive to false, tcpClient.client nothing", DebugLevel.Level_2)
+            Main1.appLogger.writeDebug("Gemini: writeTCP: set geminiAlive to false, tcpClient.client nothing", LogLevel.Error)
             Return "ERROR"
         End If
         If tcpClient.Client.Connected = False Then
@@ -724,7 +724,7 @@ Public Class GeminiCore
         End If
 
         If networkStream.CanWrite = False Or networkStream.CanRead = False Then
-            Main1.appLogger.writeDebug("Gemini: writeTCP: set geminiAlive to false, networkStream cannot read or write", DebugLevel.Level_2)
+            Main1.appLogger.writeDebug("Gemini: writeTCP: set geminiAlive to false, networkStream cannot read or write", LogLevel.Error)
             geminiAlive = False
             Return "ERROR"
         End If
@@ -738,7 +738,7 @@ Public Class GeminiCore
                 ' 500 ms wait per try, a silent amplifier holds the caller for roughly 10.5 s
                 ' before "ERROR".
                 If retryCount > 20 Then
-                    Main1.appLogger.writeDebug("Gemini: writeTCP: set geminiAlive to false, 20 retries reached. catStr=" + catStr, DebugLevel.Level_2)
+                    Main1.appLogger.writeDebug("Gemini: writeTCP: set geminiAlive to false, 20 retries reached. catStr=" + catStr, LogLevel.Error)
                     geminiAlive = False
                     Return "ERROR"
                 End If
@@ -780,8 +780,8 @@ Public Class GeminiCore
             Loop
 
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Gemini: writeTCP (catStr=" + catStr + "): cannot write to stream. " + ex.Message, DebugLevel.Level_2)
-            Main1.appLogger.writeDebug("Gemini: writeTCP (catStr=" + catStr + "): starting reconnect timer", DebugLevel.Level_0)
+            Main1.appLogger.writeDebug("Gemini: writeTCP (catStr=" + catStr + "): cannot write to stream. " + ex.Message, LogLevel.Error)
+            Main1.appLogger.writeDebug("Gemini: writeTCP (catStr=" + catStr + "): starting reconnect timer", LogLevel.Debug)
             Main1.drawGeminiConnIcons(False, "NOT CONNECTED", False)
             geminiAlive = False
             If Main1.TimerGeminiReconnect.Enabled = False And connectionClosedByUser = False Then Main1.TimerGeminiReconnect.Start()

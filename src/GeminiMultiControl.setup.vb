@@ -297,7 +297,7 @@ Partial Public Class setup
 
             Return (True)
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Setup: saveSettings - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Setup: saveSettings - EXCEPTION: " & ex.Message, LogLevel.Error)
             Return (False)
 
         End Try
@@ -332,7 +332,7 @@ Partial Public Class setup
             gbUDP.Enabled = False
 
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Setup: rbUseTCI.changed - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Setup: rbUseTCI.changed - EXCEPTION: " & ex.Message, LogLevel.Error)
 
         End Try
     End Sub
@@ -356,7 +356,7 @@ Partial Public Class setup
 
 
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Setup: rbUseOmniRig.changed - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Setup: rbUseOmniRig.changed - EXCEPTION: " & ex.Message, LogLevel.Error)
 
         End Try
     End Sub
@@ -379,7 +379,7 @@ Partial Public Class setup
             gbTCPCat.Visible = True
 
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Setup: rbUseTCPCat.changed - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Setup: rbUseTCPCat.changed - EXCEPTION: " & ex.Message, LogLevel.Error)
 
         End Try
     End Sub
@@ -396,7 +396,7 @@ Partial Public Class setup
             If OpenFileDialog1.ShowDialog() = DialogResult.OK Then tbAudioRadioConnectionLost.Text = OpenFileDialog1.FileName
 
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Setup: pbSelectAudioRadio - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Setup: pbSelectAudioRadio - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -409,7 +409,7 @@ Partial Public Class setup
 
 
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Setup: pbSelectAudioGemini - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Setup: pbSelectAudioGemini - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
     Private Sub cbDebug_CheckedChanged(sender As Object, e As EventArgs) Handles cbDebug.CheckedChanged
@@ -419,7 +419,7 @@ Partial Public Class setup
             If cbDebug.Checked = False Then cbDebugConsole.Checked = False
 
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Setup: cbDebug.changed - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Setup: cbDebug.changed - EXCEPTION: " & ex.Message, LogLevel.Error)
 
 
         End Try
@@ -436,7 +436,7 @@ Partial Public Class setup
 
 
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Setup: pbSelectDebugPath - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Setup: pbSelectDebugPath - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -463,7 +463,7 @@ Partial Public Class setup
             gbTCPCat.Enabled = False
 
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Setup: rbUseTCI.changed - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Setup: rbUseTCI.changed - EXCEPTION: " & ex.Message, LogLevel.Error)
 
 
         End Try

@@ -1,11 +1,5 @@
 Imports System.IO
 Public Class Logger
-    ' The codes writeToConsole knows: 0 plain, 1 green, 2 red, 3 dark yellow.
-    Public Enum LogLevels
-        ButtonPress = 3
-        Errors = 2
-    End Enum
-
     Private debugAbort As Boolean = False
 
     Private debugFile As String = ""
@@ -38,7 +32,7 @@ Public Class Logger
     ''' <summary>
     ''' code only picks the console colour. The file line looks the same for every code.
     ''' </summary>
-    Public Sub writeDebug(ByVal txt As String, Optional ByVal code As Int16 = 0)
+    Public Sub writeDebug(ByVal txt As String, Optional ByVal code As Int16 = LogLevel.Debug)
 
         Try
             If debugAbort Then Return
@@ -99,11 +93,11 @@ Public Class Logger
         ' Optional: Farbe je nach Code wählen (einfaches Beispiel)
         Try
             ' The colour stays set for later console output until the next call changes it.
-            If code = 2 Then
+            If code = LogLevel.Error Then
                 Console.ForegroundColor = ConsoleColor.Red
-            ElseIf code = 1 Then
+            ElseIf code = LogLevel.Info Then
                 Console.ForegroundColor = ConsoleColor.Green
-            ElseIf code = 3 Then
+            ElseIf code = LogLevel.ButtonPress Then
                 Console.ForegroundColor = ConsoleColor.DarkYellow
             Else
                 Console.ForegroundColor = ConsoleColor.White
@@ -116,19 +110,10 @@ Public Class Logger
 
 End Class
 
-Public Enum DebugLevel
-    Level_0 = 0
-    Level_1 = 1
-    Level_2 = 2
-End Enum
-
+' The codes writeToConsole knows: 0 plain, 1 green, 2 red, 3 dark yellow.
 Public Enum LogLevel
     Debug = 0
     Info = 1
     [Error] = 2
-End Enum
-
-Public Enum severityvalue
-    debug = 0
-    err = 2
+    ButtonPress = 3
 End Enum

@@ -514,13 +514,13 @@ Partial Public Class Main1
                     btnStandby.BackColor = Color.LightGray
             End Select
         Catch ex As Exception
-            appLogger.writeDebug("Main1: switchGeminiButtons - EXCEPTION: " + ex.Message, Logger.LogLevels.Errors)
+            appLogger.writeDebug("Main1: switchGeminiButtons - EXCEPTION: " + ex.Message, LogLevel.Error)
         End Try
     End Sub
 
     Private Sub btnBandSelect_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnBandSelect.Click
         Try
-            appLogger.writeDebug("Main1: DropDown 'Band' clicked", Logger.LogLevels.ButtonPress)
+            appLogger.writeDebug("Main1: DropDown 'Band' clicked", LogLevel.ButtonPress)
             ' The combo box is shown in the label's place while a band is being picked. Every
             ' close path below swaps them back.
             lblBandGemini.Visible = False
@@ -532,7 +532,7 @@ Partial Public Class Main1
             cbBandSelect.SelectedItem = lblBandGemini.Text ' default the listbox to the current band
             AddHandler cbBandSelect.SelectedIndexChanged, AddressOf cbBandSelect_SelectedIndexChanged
         Catch ex As Exception
-            appLogger.writeDebug("Main1: btnBandSelect - EXCEPTION: " + ex.Message, Logger.LogLevels.Errors)
+            appLogger.writeDebug("Main1: btnBandSelect - EXCEPTION: " + ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -546,7 +546,7 @@ Partial Public Class Main1
             ' current culture's separators, and is not NaN. Otherwise freqBandOverride keeps its
             ' previous value.
             If Double.TryParse(LblFreqFromRadio.Text, juststoredfreq) AndAlso Not Double.IsNaN(juststoredfreq) Then freqBandOverride = juststoredfreq
-            appLogger.writeDebug("Main1: DropDown 'Band' selected " & cbBandSelect.SelectedItem, Logger.LogLevels.ButtonPress)
+            appLogger.writeDebug("Main1: DropDown 'Band' selected " & cbBandSelect.SelectedItem, LogLevel.ButtonPress)
             ' freqBandOverride is updated before switchBand is called, so the switch already sees
             ' the frequency read from the label.
             switchBand(CStr(cbBandSelect.SelectedItem))
@@ -555,7 +555,7 @@ Partial Public Class Main1
             lblBandGemini.Visible = True
             cbBandSelect.Visible = False
         Catch ex As Exception
-            appLogger.writeDebug("Main1: cbBandSelect.changed - EXCEPTION: " + ex.Message, Logger.LogLevels.Errors)
+            appLogger.writeDebug("Main1: cbBandSelect.changed - EXCEPTION: " + ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -568,7 +568,7 @@ Partial Public Class Main1
             lblBandGemini.Visible = True
             cbBandSelect.Visible = False
         Catch ex As Exception
-            appLogger.writeDebug("Main1: cbBandSelect.click - EXCEPTION: " + ex.Message, Logger.LogLevels.Errors)
+            appLogger.writeDebug("Main1: cbBandSelect.click - EXCEPTION: " + ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -581,7 +581,7 @@ Partial Public Class Main1
             lblBandGemini.Visible = True
             cbBandSelect.Visible = False
         Catch ex As Exception
-            appLogger.writeDebug("Main1: cbBandSelect.dropDownClosed - EXCEPTION: " + ex.Message, Logger.LogLevels.Errors)
+            appLogger.writeDebug("Main1: cbBandSelect.dropDownClosed - EXCEPTION: " + ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -590,7 +590,7 @@ Partial Public Class Main1
             ' Clicking the peak temperature label sets the held peak back to 0.
             GeminiPeakTemp = 0
         Catch ex As Exception
-            appLogger.writeDebug("Main1: lblPeakTemp.click - EXCEPTION: " + ex.Message, Logger.LogLevels.Errors)
+            appLogger.writeDebug("Main1: lblPeakTemp.click - EXCEPTION: " + ex.Message, LogLevel.Error)
         End Try
     End Sub
 

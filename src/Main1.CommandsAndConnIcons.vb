@@ -32,7 +32,7 @@ Partial Public Class Main1
             ' the help window instead.
             If s.IndexOf("/") = -1 And s.IndexOf("-") = -1 Then
                 If debug Then
-                    appLogger.writeDebug("Main1: received external command - wrong syntax (/ or -)", 0)
+                    appLogger.writeDebug("Main1: received external command - wrong syntax (/ or -)", LogLevel.Debug)
                 End If
                 help.Show()
                 help.BringToFront()
@@ -40,7 +40,7 @@ Partial Public Class Main1
             End If
 
             If debug Then
-                appLogger.writeDebug("Main1: processArguments: string command: " + s, 0)
+                appLogger.writeDebug("Main1: processArguments: string command: " + s, LogLevel.Debug)
             End If
 
             'we have to wait for Gemini, otherwise Gemini sends standby after Connection (Standby is default)
@@ -49,7 +49,7 @@ Partial Public Class Main1
                 ' replaces the first, and nothing is executed on this call.
                 extCmdBuffer = s
                 If debug Then
-                    appLogger.writeDebug("Main1: received external command - gemini not alive. we throw it into cmd-buffer", 0)
+                    appLogger.writeDebug("Main1: received external command - gemini not alive. we throw it into cmd-buffer", LogLevel.Debug)
                 End If
                 Return
             End If
@@ -128,7 +128,7 @@ Partial Public Class Main1
                     'do nothing
                 Case Else
                     If debug Then
-                        appLogger.writeDebug("Main1: received external command - no routine found for " & realCmd, 0)
+                        appLogger.writeDebug("Main1: received external command - no routine found for " & realCmd, LogLevel.Debug)
                     End If
 
                     help.Show()
@@ -137,7 +137,7 @@ Partial Public Class Main1
         Catch ex As Exception
             ' Exceptions are swallowed here and only logged when debug is on.
             If debug Then
-                appLogger.writeDebug("Main1: processArguments - EXCEPTION: " & ex.Message, 2)
+                appLogger.writeDebug("Main1: processArguments - EXCEPTION: " & ex.Message, LogLevel.Error)
             End If
         End Try
     End Sub
@@ -145,12 +145,12 @@ Partial Public Class Main1
     Private Sub btnAntA_Click(sender As Object, e As EventArgs) Handles btnAntA.Click
         Try
             If debug Then
-                appLogger.writeDebug("Main1: Button 'Antenna A' clicked", 0)
+                appLogger.writeDebug("Main1: Button 'Antenna A' clicked", LogLevel.Debug)
             End If
             switchAntenna("A")
         Catch ex As Exception
             If debug Then
-                appLogger.writeDebug("Main1: btnAntA - EXCEPTION: " & ex.Message, 2)
+                appLogger.writeDebug("Main1: btnAntA - EXCEPTION: " & ex.Message, LogLevel.Error)
             End If
         End Try
     End Sub
@@ -158,12 +158,12 @@ Partial Public Class Main1
     Private Sub btnAntB_Click(sender As Object, e As EventArgs) Handles btnAntB.Click
         Try
             If debug Then
-                appLogger.writeDebug("Main1: Button 'Antenna B' clicked", 0)
+                appLogger.writeDebug("Main1: Button 'Antenna B' clicked", LogLevel.Debug)
             End If
             switchAntenna("B")
         Catch ex As Exception
             If debug Then
-                appLogger.writeDebug("Main1: btnAntB - EXCEPTION: " & ex.Message, 2)
+                appLogger.writeDebug("Main1: btnAntB - EXCEPTION: " & ex.Message, LogLevel.Error)
             End If
         End Try
     End Sub
@@ -171,12 +171,12 @@ Partial Public Class Main1
     Private Sub btnAntC_Click(sender As Object, e As EventArgs) Handles btnAntC.Click
         Try
             If debug Then
-                appLogger.writeDebug("Main1: Button 'Antenna C' clicked", 0)
+                appLogger.writeDebug("Main1: Button 'Antenna C' clicked", LogLevel.Debug)
             End If
             switchAntenna("C")
         Catch ex As Exception
             If debug Then
-                appLogger.writeDebug("Main1: btnAntC - EXCEPTION: " & ex.Message, 2)
+                appLogger.writeDebug("Main1: btnAntC - EXCEPTION: " & ex.Message, LogLevel.Error)
             End If
         End Try
     End Sub
@@ -194,13 +194,13 @@ Partial Public Class Main1
                 Me.lblTCITimer.Text = "2"
 
                 If debug Then
-                    appLogger.writeDebug("Main: TimerTCIAlive active", 0)
+                    appLogger.writeDebug("Main: TimerTCIAlive active", LogLevel.Debug)
                 End If
 
                 'check status of tci
                 If TCI.sendTci("ISALIVE? (Gemini Multi Control)") = False Then
                     If debug Then
-                        appLogger.writeDebug("Main: TimerTCIAlive: TCI not alive!", 2)
+                        appLogger.writeDebug("Main: TimerTCIAlive: TCI not alive!", LogLevel.Error)
                     End If
                     If diagActive Then
                         diag.lblRadio.Text = "not connected"
@@ -219,7 +219,7 @@ Partial Public Class Main1
                         ' checks or reconnects happen until the timer is started again.
                         If TCI.connectionClosedByUser Then
                             If debug Then
-                                appLogger.writeDebug("Main: TimerTCIAlive: Connection closed by user. Stop Timer.", 0)
+                                appLogger.writeDebug("Main: TimerTCIAlive: Connection closed by user. Stop Timer.", LogLevel.Debug)
                             End If
                             TimerTCIAlive.Stop()
                             drawTCIConnIcons(False, "NOT CONNECTED", False)
@@ -238,7 +238,7 @@ Partial Public Class Main1
                     ' early exit.
                     If Not TCI.connectionClosedByUser Then
                         If debug Then
-                            appLogger.writeDebug("Main: TimerTCIAlive: try reconnectTCI", 0)
+                            appLogger.writeDebug("Main: TimerTCIAlive: try reconnectTCI", LogLevel.Debug)
                         End If
                         reconnectTCI()
                     End If
@@ -253,7 +253,7 @@ Partial Public Class Main1
             End If
         Catch ex As Exception
             If debug Then
-                appLogger.writeDebug("Main1: TimerTCIAlive - EXCEPTION: " & ex.Message, 2)
+                appLogger.writeDebug("Main1: TimerTCIAlive - EXCEPTION: " & ex.Message, LogLevel.Error)
             End If
         End Try
     End Sub
@@ -273,7 +273,7 @@ Partial Public Class Main1
                 TimerPeakHold.Stop()
             End If
         Catch ex As Exception
-            appLogger.writeDebug("Main1: TimerPeakHold - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: TimerPeakHold - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -324,7 +324,7 @@ Partial Public Class Main1
             ' Any failure while drawing is treated as disconnected, even if the connected branch
             ' had already started.
             RadioCommState = False
-            appLogger.writeDebug("Main1: drawOmnirigConnIcons - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: drawOmnirigConnIcons - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -391,7 +391,7 @@ Partial Public Class Main1
             End If
         Catch ex As Exception
             RadioCommState = False
-            appLogger.writeDebug("Main1: drawTCIConnIcons - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: drawTCIConnIcons - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -448,7 +448,7 @@ Partial Public Class Main1
             End If
         Catch ex As Exception
             RadioCommState = False
-            appLogger.writeDebug("Main1: drawTCPIPConnIcons - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: drawTCPIPConnIcons - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -503,7 +503,7 @@ Partial Public Class Main1
             End If
         Catch ex As Exception
             RadioCommState = False
-            appLogger.writeDebug("Main1: drawUDPConnIcons - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: drawUDPConnIcons - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -560,7 +560,7 @@ Partial Public Class Main1
             End If
         Catch ex As Exception
             GeminiCommState = False
-            appLogger.writeDebug("Main1: drawGeminiConnIcons - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: drawGeminiConnIcons - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -606,7 +606,7 @@ Partial Public Class Main1
             End If
 
         Catch ex As Exception
-            appLogger.writeDebug("Main1: TimerRadioConnFlash - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: TimerRadioConnFlash - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -622,7 +622,7 @@ Partial Public Class Main1
                 lblGeminiConnection.Visible = Not lblGeminiConnection.Visible
             End If
         Catch ex As Exception
-            appLogger.writeDebug("Main1: TimerGeminiFlash - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: TimerGeminiFlash - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 

@@ -97,7 +97,7 @@ Partial Public Class Main1
                 diag.lblRadio.ForeColor = Color.Orange
             End If
         Catch ex As Exception
-            appLogger.writeDebug("Main1: pbRadioConnected.Click - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: pbRadioConnected.Click - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -142,7 +142,7 @@ Partial Public Class Main1
                 TCI.sendTci("vfo:1,1;")
             End If
         Catch ex As Exception
-            appLogger.writeDebug("Main1: TimerTCIQuery - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: TimerTCIQuery - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -166,7 +166,7 @@ Partial Public Class Main1
                 TimerFlashHighSWR.Stop()
             End If
         Catch ex As Exception
-            appLogger.writeDebug("Main1: TimerFlashHighSWR - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: TimerFlashHighSWR - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -179,7 +179,7 @@ Partial Public Class Main1
             pbAlarmRadioOn.Visible = False
             AlarmRadio = False
         Catch ex As Exception
-            appLogger.writeDebug("Main1: pbAlarmRadioOn.Click - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: pbAlarmRadioOn.Click - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -190,7 +190,7 @@ Partial Public Class Main1
             pbAlarmRadioOn.Visible = True
             AlarmRadio = True
         Catch ex As Exception
-            appLogger.writeDebug("Main1: pbAlarmRadioOff.Click - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: pbAlarmRadioOff.Click - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -202,7 +202,7 @@ Partial Public Class Main1
             pbAlarmGeminiOn.Visible = False
             AlarmGemini = False
         Catch ex As Exception
-            appLogger.writeDebug("Main1: pbAlarmGeminiOn.Click - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: pbAlarmGeminiOn.Click - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -213,7 +213,7 @@ Partial Public Class Main1
             pbAlarmGeminiOn.Visible = True
             AlarmGemini = True
         Catch ex As Exception
-            appLogger.writeDebug("Main1: pbAlarmGeminiOff.Click - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: pbAlarmGeminiOff.Click - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -222,7 +222,7 @@ Partial Public Class Main1
             LblPeakHold.Visible = True
             LblTXPeak.Visible = False
         Catch ex As Exception
-            appLogger.writeDebug("Main1: LblTXPeak.Click - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: LblTXPeak.Click - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -450,7 +450,7 @@ Partial Public Class Main1
             pbStateRun.Visible = False
             pbStateStandby.Visible = True
         Catch ex As Exception
-            appLogger.writeDebug("Main1: btnStandby - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: btnStandby - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -461,7 +461,7 @@ Partial Public Class Main1
             pbStateStandby.Visible = False
             pbStateRun.Visible = True
         Catch ex As Exception
-            appLogger.writeDebug("Main: Gemini btnRun - EXCEPTION: ", 2)
+            appLogger.writeDebug("Main: Gemini btnRun - EXCEPTION: ", LogLevel.Error)
         End Try
     End Sub
 
@@ -548,7 +548,7 @@ Partial Public Class Main1
             End If
 
         Catch ex As Exception
-            appLogger.writeDebug("Main1: TimerUDPAlive - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: TimerUDPAlive - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 

@@ -109,7 +109,7 @@ Partial Public Class Main1
             udpListener().Wait(1)
 
         Catch ex As Exception
-            If debug = True Then appLogger.writeDebug("Main1: startUDPListener - EXCEPTION: " + ex.Message, 2)
+            If debug = True Then appLogger.writeDebug("Main1: startUDPListener - EXCEPTION: " + ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -124,7 +124,7 @@ Partial Public Class Main1
             ' band
             Me.LblBandRadio.ForeColor = Color.DarkOliveGreen
         Catch ex As Exception
-            If debug = True Then appLogger.writeDebug("Main: StopOmniRig - EXCEPTION: ", 2)
+            If debug = True Then appLogger.writeDebug("Main: StopOmniRig - EXCEPTION: ", LogLevel.Error)
         End Try
     End Sub
 
@@ -145,7 +145,7 @@ Partial Public Class Main1
             ShowRigStatus()
             ShowRigParams()
         Catch ex As Exception
-            If debug = True Then appLogger.writeDebug("Main: SelectRig (OmniRig) - EXCEPTION: ", 2)
+            If debug = True Then appLogger.writeDebug("Main: SelectRig (OmniRig) - EXCEPTION: ", LogLevel.Error)
         End Try
     End Sub
 
@@ -186,7 +186,7 @@ Partial Public Class Main1
                 OmniRigCommState = True
             End If
         Catch ex As Exception
-            If debug = True Then appLogger.writeDebug("Main: ShowRigStatus (OmniRig) - EXCEPTION: ", 2)
+            If debug = True Then appLogger.writeDebug("Main: ShowRigStatus (OmniRig) - EXCEPTION: ", LogLevel.Error)
         End Try
     End Sub
 
@@ -247,7 +247,7 @@ Partial Public Class Main1
             Me.LblBandRadio.Text = bpaf
 
         Catch ex As Exception
-            If debug = True Then appLogger.writeDebug("Main: ShowRigParams (OmniRig) - EXCEPTION: ", 2)
+            If debug = True Then appLogger.writeDebug("Main: ShowRigParams (OmniRig) - EXCEPTION: ", LogLevel.Error)
         End Try
     End Sub
 
@@ -261,7 +261,7 @@ Partial Public Class Main1
             ' when the engine is missing or the call fails.
             OmniRigGetTRXName = If(OurRigNo = 2, Me.OmniRigEngine.Rig2, Me.OmniRigEngine.Rig1).RigType
         Catch ex As Exception
-            If debug = True Then appLogger.writeDebug("Main: OmniRigGetTRXName - EXCEPTION: ", 2)
+            If debug = True Then appLogger.writeDebug("Main: OmniRigGetTRXName - EXCEPTION: ", LogLevel.Error)
             OmniRigGetTRXName = "- - -"
         End Try
     End Function
@@ -347,7 +347,7 @@ Partial Public Class Main1
             If debug = True Then appLogger.writeDebug("Main1: Button 'Run' clicked")
             switchStandby("run")
         Catch ex As Exception
-            If debug = True Then appLogger.writeDebug("Main: Gemini btnRun - EXCEPTION: ", 2)
+            If debug = True Then appLogger.writeDebug("Main: Gemini btnRun - EXCEPTION: ", LogLevel.Error)
         End Try
     End Sub
 
@@ -489,7 +489,7 @@ Partial Public Class Main1
             If debug = True Then appLogger.writeDebug("Main1: Button 'Power min' clicked")
             switchPower("min")                                                  ' switch power low
         Catch ex As Exception
-            If debug = True Then appLogger.writeDebug("Main1: btnPWRMin - EXCEPTION: " + ex.Message, 2)
+            If debug = True Then appLogger.writeDebug("Main1: btnPWRMin - EXCEPTION: " + ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -498,7 +498,7 @@ Partial Public Class Main1
             If debug = True Then appLogger.writeDebug("Main1: Button 'Power max' clicked")
             switchPower("max")                                                          ' switch power full
         Catch ex As Exception
-            If debug = True Then appLogger.writeDebug("Main1: btnPWRHigh - EXCEPTION: " + ex.Message, 2)
+            If debug = True Then appLogger.writeDebug("Main1: btnPWRHigh - EXCEPTION: " + ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -507,7 +507,7 @@ Partial Public Class Main1
             If debug = True Then appLogger.writeDebug("Main1: Button 'Standby' clicked")
             switchStandby("standby")                                                          ' switch to standby
         Catch ex As Exception
-            If debug = True Then appLogger.writeDebug("Main1: btnStandby - EXCEPTION: " + ex.Message, 2)
+            If debug = True Then appLogger.writeDebug("Main1: btnStandby - EXCEPTION: " + ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -516,7 +516,7 @@ Partial Public Class Main1
             If debug = True Then appLogger.writeDebug("Main1: Button 'Power med' clicked")
             switchPower("med")                                                          ' switch power medium
         Catch ex As Exception
-            If debug = True Then appLogger.writeDebug("Main1: btnPWRMed - EXCEPTION: " + ex.Message, 2)
+            If debug = True Then appLogger.writeDebug("Main1: btnPWRMed - EXCEPTION: " + ex.Message, LogLevel.Error)
         End Try
     End Sub
 

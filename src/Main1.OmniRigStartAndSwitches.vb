@@ -21,11 +21,11 @@ Partial Public Class Main1
                 Dim udpResponse As UdpReceiveResult = Await RUDPClient.ReceiveAsync()
                 ' ASCII decoding turns any byte above 127 into "?".
                 Dim data As String = System.Text.Encoding.ASCII.GetString(udpResponse.Buffer)
-                If debug Then appLogger.writeDebug("Main1: udplistener received data", 0)
+                If debug Then appLogger.writeDebug("Main1: udplistener received data", LogLevel.Debug)
                 udplisten.ReadUDPXml(data, UDPRadioNr)
             Loop
         Catch ex As Exception
-            If debug Then appLogger.writeDebug("Main1: udplistener stopped - EXCEPTION: " & ex.Message, 2)
+            If debug Then appLogger.writeDebug("Main1: udplistener stopped - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Function
 
@@ -42,11 +42,11 @@ Partial Public Class Main1
         ' creation call already running is not interrupted, and its result is dropped.
         Dim firstFinished = Await Task.WhenAny(omniRigEngineTask, timeoutTask)
         If firstFinished Is timeoutTask Then
-            If debug Then appLogger.writeDebug("Main1 - CreateOmniRigEngineAsync. Timed out after " & timeout & "ms", 2)
+            If debug Then appLogger.writeDebug("Main1 - CreateOmniRigEngineAsync. Timed out after " & timeout & "ms", LogLevel.Error)
             cts.Cancel()
             Return Nothing
         Else
-            If debug Then appLogger.writeDebug("Main1 - CreateOmniRigEngineAsync. OmniRigEngine successfully created", 1)
+            If debug Then appLogger.writeDebug("Main1 - CreateOmniRigEngineAsync. OmniRigEngine successfully created", LogLevel.Info)
             Return Await omniRigEngineTask
         End If
 
@@ -57,10 +57,10 @@ Partial Public Class Main1
             ' if OmniRig is already running, don't try again
             Dim retries As Integer = 0
             If OmniRigEngine IsNot Nothing Then
-                If debug Then appLogger.writeDebug("Main: StartOmniRig - already created - exit StartOmniRig()", 0)
+                If debug Then appLogger.writeDebug("Main: StartOmniRig - already created - exit StartOmniRig()", LogLevel.Debug)
                 Exit Sub
             Else
-                If debug Then appLogger.writeDebug("Main: StartOmniRig - try to create OmniRig object", 0)
+                If debug Then appLogger.writeDebug("Main: StartOmniRig - try to create OmniRig object", LogLevel.Debug)
                 ' First attempt waits 3000 ms, each retry 2000 ms; with six retries the worst case
                 ' is 3000 + 6 × 2000 = 15000 ms before giving up.
                 OmniRigEngine = Await CreateOmniRigEngineAsync(3000)
@@ -68,17 +68,17 @@ Partial Public Class Main1
                 Do While (retries < 6) And OmniRigEngine Is Nothing
                     retries = retries + 1
                     OmniRigEngine = Await CreateOmniRigEngineAsync(2000)
-                    If debug Then appLogger.writeDebug("Main: StartOmniRig - try to create OmniRig object. retries=" & retries, 0)
+                    If debug Then appLogger.writeDebug("Main: StartOmniRig - try to create OmniRig object. retries=" & retries, LogLevel.Debug)
                 Loop
 
             End If
 
             If OmniRigEngine Is Nothing Then
-                If debug Then appLogger.writeDebug("Main: StartOmniRig -Unable to start Omnirig. We tried 5x", 2)
+                If debug Then appLogger.writeDebug("Main: StartOmniRig -Unable to start Omnirig. We tried 5x", LogLevel.Error)
             ElseIf OmniRigEngine.InterfaceVersion < 257 Then      '<1.10
-                If debug Then appLogger.writeDebug("Main: StartOmniRig - wrong OmniRig version. 1.1 - 1.99 needed", 0)
+                If debug Then appLogger.writeDebug("Main: StartOmniRig - wrong OmniRig version. 1.1 - 1.99 needed", LogLevel.Debug)
             ElseIf OmniRigEngine.InterfaceVersion > 665 Then        '>1.99
-                If debug Then appLogger.writeDebug("Main: StartOmniRig - wrong OmniRig version. 1.1 - 1.99 needed", 0)
+                If debug Then appLogger.writeDebug("Main: StartOmniRig - wrong OmniRig version. 1.1 - 1.99 needed", LogLevel.Debug)
             Else
                 SelectRig(OurRigNo)
                 LblFreqFromRadio.ForeColor = Color.LawnGreen
@@ -87,7 +87,7 @@ Partial Public Class Main1
             End If
 
             ' nothing chosen or wrong rig chosen or not running with admin rights OR Omnirig not installed
-            If debug Then appLogger.writeDebug("Main: StartOmniRig ERROR creating OmniRig object. Not installed, wrong number or running with admin-rights", 2)
+            If debug Then appLogger.writeDebug("Main: StartOmniRig ERROR creating OmniRig object. Not installed, wrong number or running with admin-rights", LogLevel.Error)
             ' Clearing a rejected engine lets a later StartOmniRig call try again instead of
             ' leaving at the already-created check.
             OmniRigEngine = Nothing
@@ -96,7 +96,7 @@ Partial Public Class Main1
             LblFreqFromRadio.ForeColor = Color.DarkOliveGreen
             LblBandRadio.ForeColor = Color.DarkOliveGreen
         Catch ex As Exception
-            If debug Then appLogger.writeDebug("Main: StartOmniRig - EXCEPTION: ", 2)
+            If debug Then appLogger.writeDebug("Main: StartOmniRig - EXCEPTION: ", LogLevel.Error)
         End Try
     End Sub
     '##########################################################
@@ -118,7 +118,7 @@ Partial Public Class Main1
                                       })
                 UDPSend.sendTxt(json)
             End If
-            If debug Then appLogger.writeDebug("Main1: Form closed. Application closed", 0)
+            If debug Then appLogger.writeDebug("Main1: Form closed. Application closed", LogLevel.Debug)
 
             ' Hide the tray icon so it does not stay after the process exits.
             trayhelper.tray.Visible = False
@@ -138,15 +138,15 @@ Partial Public Class Main1
         Try
             ' Anything other than "standby", in any letter case, sends R1 and switches to operate.
             If LCase(action) = "standby" Then
-                If debug Then appLogger.writeDebug("Main1: Mode-Switch R0 sent to Gemini. Mode STANDBY", 0)
+                If debug Then appLogger.writeDebug("Main1: Mode-Switch R0 sent to Gemini. Mode STANDBY", LogLevel.Debug)
                 Await Gemini.writeTCP("R0", , "R")
 
             Else
-                If debug Then appLogger.writeDebug("Main1: Mode-Switch R1 sent to Gemini. Mode RUN", 0)
+                If debug Then appLogger.writeDebug("Main1: Mode-Switch R1 sent to Gemini. Mode RUN", LogLevel.Debug)
                 Await Gemini.writeTCP("R1", , "R")
             End If
         Catch ex As Exception
-            If debug Then appLogger.writeDebug("Main1: switchStandby - EXCEPTION: " & ex.Message, 2)
+            If debug Then appLogger.writeDebug("Main1: switchStandby - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -172,7 +172,7 @@ Partial Public Class Main1
                 ' band switch only when amp not is unplugged
                 If Gemini.geminiAlive Then
                     Await Gemini.writeTCP("B" & band, , "B")
-                    If debug Then appLogger.writeDebug("Main1: Band-Switch sent to Gemini. Band " & band, 0)
+                    If debug Then appLogger.writeDebug("Main1: Band-Switch sent to Gemini. Band " & band, LogLevel.Debug)
 
                     ' Band state and power are updated only after the command was written; if
                     ' writeTCP throws, neither runs.
@@ -181,7 +181,7 @@ Partial Public Class Main1
                 End If
             End If
         Catch ex As Exception
-            If debug Then appLogger.writeDebug("Main1: switchBand - EXCEPTION: " & ex.Message, 2)
+            If debug Then appLogger.writeDebug("Main1: switchBand - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 

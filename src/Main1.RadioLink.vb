@@ -22,14 +22,14 @@ Partial Public Class Main1
         Try
             Select Case commType
                 Case "TCI"
-                    appLogger.writeDebug("Main: TCI - user clicked connect. Call reconnect", 0)
+                    appLogger.writeDebug("Main: TCI - user clicked connect. Call reconnect", LogLevel.Debug)
                     ' This clears the flag that switchTCIDevice sets to suppress reconnects.
                     ' Leaving it set would keep that suppression on after the user asked to
                     ' connect.
                     TCI.connectionClosedByUser = False
                     reconnectTCI()
                 Case "TCPIPCat"
-                    appLogger.writeDebug("Main: TCPIPCat - user clicked connect. Call connectToTCPIPCat", 0)
+                    appLogger.writeDebug("Main: TCPIPCat - user clicked connect. Call connectToTCPIPCat", LogLevel.Debug)
                     tcpcat.connectionClosedByUser = False
                     Await connectToTCPIPCat()
                 Case "OmniRig"
@@ -51,7 +51,7 @@ Partial Public Class Main1
             End If
 
         Catch ex As Exception
-            appLogger.writeDebug("Main1: pbRadioDisconnected.Click - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: pbRadioDisconnected.Click - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
 
     End Sub
@@ -125,12 +125,12 @@ Partial Public Class Main1
     ''' goes to TCI1. Nothing happens unless commType is "TCI".
     ''' </summary>
     Public Async Sub switchTCIDevice(targettcidev)
-        appLogger.writeDebug("Main: switchTCIDevice tcidev='" & targettcidev & "'", 1)
+        appLogger.writeDebug("Main: switchTCIDevice tcidev='" & targettcidev & "'", LogLevel.Info)
 
         'on target "" then select next device
         If commType = "TCI" Then
             If targettcidev = "" Then
-                appLogger.writeDebug("Main: switchTCIDevice - swapping", 1)
+                appLogger.writeDebug("Main: switchTCIDevice - swapping", LogLevel.Info)
                 Select Case usedTCIDevice
                     Case "TCI1"
                         usedTCIDevice = "TCI2"
@@ -164,21 +164,21 @@ Partial Public Class Main1
 
                 Select Case targettcidev
                     Case "1"
-                        appLogger.writeDebug("Main: switchTCIDevice - switch to 1", 1)
+                        appLogger.writeDebug("Main: switchTCIDevice - switch to 1", LogLevel.Info)
                         usedTCIDevice = "TCI1"
                         TCI.connectionClosedByUser = True  'flag to supress reconnect in callback
                         TCI.closeConnection()
                         Await connectToTCI()
 
                     Case "2"
-                        appLogger.writeDebug("Main: switchTCIDevice - switch to 2", 1)
+                        appLogger.writeDebug("Main: switchTCIDevice - switch to 2", LogLevel.Info)
                         usedTCIDevice = "TCI2"
                         TCI.connectionClosedByUser = True  'flag to supress reconnect in callback
                         TCI.closeConnection()
                         Await connectToTCI()
 
                     Case "3"
-                        appLogger.writeDebug("Main: switchTCIDevice - switch to 3", 1)
+                        appLogger.writeDebug("Main: switchTCIDevice - switch to 3", LogLevel.Info)
                         usedTCIDevice = "TCI3"
                         TCI.connectionClosedByUser = True  'flag to supress reconnect in callback
                         TCI.closeConnection()
@@ -186,7 +186,7 @@ Partial Public Class Main1
 
                     ' Any target other than "1", "2" or "3" selects TCI1.
                     Case Else
-                        appLogger.writeDebug("Main: switchTCIDevice - switch to 1", 1)
+                        appLogger.writeDebug("Main: switchTCIDevice - switch to 1", LogLevel.Info)
                         usedTCIDevice = "TCI1"
                         TCI.connectionClosedByUser = True  'flag to supress reconnect in callback
                         TCI.closeConnection()

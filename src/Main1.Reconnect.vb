@@ -20,11 +20,11 @@ Partial Public Class Main1
     ''' </summary>
     Private Async Sub Timer1_Tick(sender As Object, e As EventArgs) Handles TimerGeminiReconnect.Tick
         Try
-            appLogger.writeDebug("Main1: TimerGeminiReconnect: started", 0)
+            appLogger.writeDebug("Main1: TimerGeminiReconnect: started", LogLevel.Debug)
             Timer1Seconds += 1
             lblReconnects.Text = Timer1Seconds
             If Not Gemini.geminiAlive Then                      ' Gemini connection lost? Check every second
-                appLogger.writeDebug("Main1: TimerGeminiReconnect: geminiAlive is false", 0)
+                appLogger.writeDebug("Main1: TimerGeminiReconnect: geminiAlive is false", LogLevel.Debug)
                 ' audioPAplayed limits the sound to once per outage and is cleared only when
                 ' geminiAlive is true. An empty previousGeminiState means no earlier state, so the
                 ' first start stays silent.
@@ -38,17 +38,17 @@ Partial Public Class Main1
                     drawGeminiConnIcons(False, "CONNECTING", True)
                 End If
 
-                appLogger.writeDebug("Main1: TimerGeminiReconnect: calling OpenConnection", 0)
+                appLogger.writeDebug("Main1: TimerGeminiReconnect: calling OpenConnection", LogLevel.Debug)
                 Await Gemini.OpenConnection()                     ' Make gemini (re)connection
             Else
                 audioPAplayed = False                       ' Gemini is online
                 drawGeminiConnIcons(True, "CONNECTED", False)
-                appLogger.writeDebug("Main1: TimerGeminiReconnect: geminiAlive = true, stop timer", 0)
+                appLogger.writeDebug("Main1: TimerGeminiReconnect: geminiAlive = true, stop timer", LogLevel.Debug)
                 TimerGeminiReconnect.Stop()                 ' Stop the timer as the connection is made
             End If
 
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Main1: TimerGeminiReconnect - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Main1: TimerGeminiReconnect - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -56,14 +56,14 @@ Partial Public Class Main1
     Public Async Sub Click_pbGemConnected()
         Try
             drawGeminiConnIcons(False, "NOT CONNECTED", False)
-            appLogger.writeDebug("Main: Gemini - user closed connection...stop TimerGeminiReconnect and TimerGeminiFlash", 0)
+            appLogger.writeDebug("Main: Gemini - user closed connection...stop TimerGeminiReconnect and TimerGeminiFlash", LogLevel.Debug)
             TimerGeminiReconnect.Stop()
             TimerGeminiFlash.Stop()
             switchGeminiButtons("offline", "", "")
             ' The flag is set before awaiting closeConnection, so it is already true while the
             ' close is in progress.
             Gemini.connectionClosedByUser = True        ' Distinguish between user closed connection and lost connection due to i.e. provider problem, pc doing updates etc.
-            appLogger.writeDebug("Main: Gemini closing connection now", 0)
+            appLogger.writeDebug("Main: Gemini closing connection now", LogLevel.Debug)
             Await Gemini.closeConnection()              ' Close connection to Gemini
             If diagActive Then
                 diag.LblPAConnected.Text = "not connected"
@@ -71,17 +71,17 @@ Partial Public Class Main1
                 diag.geminiNotAlive()
             End If
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Main1: GemConnected click - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Main1: GemConnected click - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
     Private Async Sub pbGemDisconnected_Click(sender As Object, e As EventArgs) Handles pbGemDisconnected.Click
         Try
-            appLogger.writeDebug("Main: Gemini - user clicked connect", 0)
+            appLogger.writeDebug("Main: Gemini - user clicked connect", LogLevel.Debug)
             ' While the reconnect timer runs, this click cancels reconnecting instead of
             ' connecting.
             If TimerGeminiReconnect.Enabled Then    ' Only if timer is actually running, if not there is no need to close connection
-                appLogger.writeDebug("Main: Gemini - reconnect timer running, we stop now", 0)
+                appLogger.writeDebug("Main: Gemini - reconnect timer running, we stop now", LogLevel.Debug)
                 Gemini.connectionClosedByUser = True
                 TimerGeminiReconnect.Stop()
                 Await Gemini.closeConnection()      ' Close connection to Gemini as we stop reconnecting from now
@@ -99,12 +99,12 @@ Partial Public Class Main1
                 ' This must run before connectionClosedByUser is reset below, because it reads the
                 ' old value. It makes the next failed attempt skip the PA-lost sound.
                 If Gemini.connectionClosedByUser Then audioPAplayed = True     ' If it is already connected and we start reconnect after the user closed the connection, user disables sound of PA unplugged
-                appLogger.writeDebug("Main: Gemini - call OpenConnection()", 0)
+                appLogger.writeDebug("Main: Gemini - call OpenConnection()", LogLevel.Debug)
                 Gemini.connectionClosedByUser = False                          ' User opens the connection again, reset the variable in case it was set
                 Await Gemini.OpenConnection()                                  ' Open the connection
             End If
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Main1: GemDisConnected click - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Main1: GemDisConnected click - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -116,7 +116,7 @@ Partial Public Class Main1
             ' visible.
             lblTrip.Visible = False
         Catch ex As Exception
-            appLogger.writeDebug("Main1: lbTrip click - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: lbTrip click - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -138,7 +138,7 @@ Partial Public Class Main1
         initLevelMeterFinished = true   ' We use this in writeTCP to start observing levelmeter output
         return True ' Levelmeter drawn
         catch ex as exception
-            appLogger.writeDebug("Main1: initLevelmeter async - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: initLevelmeter async - EXCEPTION: " & ex.Message, LogLevel.Error)
             ' On failure initLevelMeterFinished is left unchanged, but callers still get True.
             Return true ' Even if something is wrong we do not want to hang the programm
         End try
@@ -155,14 +155,14 @@ Partial Public Class Main1
                 Await tcpcat.main(False)        ' First try to startup
             End If
         Catch ex As Exception
-            appLogger.writeDebug("Main1: reconnectTCPIPCat - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: reconnectTCPIPCat - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
     Public Async Sub TimerTCPIPAlive_Tick(sender As Object, e As EventArgs) Handles TimerTCPIPAlive.Tick
         Try
             If debug And TCPIPTimerSeconds = 0 Then
-                appLogger.writeDebug("Main1: TimerTCPIPAlive: started", 0)
+                appLogger.writeDebug("Main1: TimerTCPIPAlive: started", LogLevel.Debug)
             End If
 
             TCPIPTimerSeconds += 1
@@ -171,7 +171,7 @@ Partial Public Class Main1
             ' tick, and the Mod 3 test only thins out the log.
             If TCPIPTimerSeconds > 2 Then
                 If TCPIPTimerSeconds Mod 3 = 0 Then
-                    appLogger.writeDebug("Main1: TimerTCPIPAlive: active. Ticks=" & TCPIPTimerSeconds, 0)
+                    appLogger.writeDebug("Main1: TimerTCPIPAlive: active. Ticks=" & TCPIPTimerSeconds, LogLevel.Debug)
                 End If
                 If Not Await tcpcat.isAlive() Then        ' This is done every 3 seconds if no connection and once at timer expiration
                     LblFreqFromRadio.ForeColor = Color.DarkOliveGreen
@@ -188,7 +188,7 @@ Partial Public Class Main1
                         diag.lblRadio.ForeColor = Color.Orange
                     End If
                     TimerRadioConnFlash.Start()
-                    appLogger.writeDebug("Main1: TimerTCPIPAlive: reconnectTCPIPCat", 0)
+                    appLogger.writeDebug("Main1: TimerTCPIPAlive: reconnectTCPIPCat", LogLevel.Debug)
                     ' This call is not awaited. The tick ends while the reconnect runs, and a
                     ' later tick calls it again if isAlive is still false.
                     reconnectTCPIPCat()
@@ -201,7 +201,7 @@ Partial Public Class Main1
                     ' The listener starts only once while listenerActive is true, although this
                     ' branch runs on every alive tick.
                     If Not tcpcat.listenerActive Then
-                        appLogger.writeDebug("Main1: TimerTCPIPAlive: startListener", 0)
+                        appLogger.writeDebug("Main1: TimerTCPIPAlive: startListener", LogLevel.Debug)
                         tcpcat.startListener()    ' start the TCP/IP listner for unsolicited updates incoming
                     End If
                     If diagActive Then
@@ -212,7 +212,7 @@ Partial Public Class Main1
             End If
 
         Catch ex As Exception
-            appLogger.writeDebug("Main1: TimerTCPIPAlive - EXCEPTION: " & ex.Message, 2)
+            appLogger.writeDebug("Main1: TimerTCPIPAlive - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 

@@ -52,12 +52,12 @@ Partial Public Class Main1
                         Await Gemini.writeTCP("B" & GeminiBand & ",C", False, "A")
                 End Select
                 If debug = True Then
-                    Main1.appLogger.writeDebug("Main1: Antenna-Switch sent to Gemini. Antenna " & ant, 0)
+                    Main1.appLogger.writeDebug("Main1: Antenna-Switch sent to Gemini. Antenna " & ant, LogLevel.Debug)
                 End If
             End If
         Catch ex As Exception
             If debug = True Then
-                Main1.appLogger.writeDebug("Main1: switchAntenna - EXCEPTION: " & ex.Message, 2)
+                Main1.appLogger.writeDebug("Main1: switchAntenna - EXCEPTION: " & ex.Message, LogLevel.Error)
             End If
         End Try
 
@@ -79,12 +79,12 @@ Partial Public Class Main1
                         Await Gemini.writeTCP("PH", False, "P")
                 End Select
                 If debug = True Then
-                    Main1.appLogger.writeDebug("Main1: Powerlevel-Switch sent to Gemini. Powerlevel " & pwr, 0)
+                    Main1.appLogger.writeDebug("Main1: Powerlevel-Switch sent to Gemini. Powerlevel " & pwr, LogLevel.Debug)
                 End If
             End If
         Catch ex As Exception
             If debug = True Then
-                Main1.appLogger.writeDebug("Main1: switchPower - EXCEPTION: " & ex.Message, 2)
+                Main1.appLogger.writeDebug("Main1: switchPower - EXCEPTION: " & ex.Message, LogLevel.Error)
             End If
         End Try
 
@@ -108,7 +108,7 @@ Partial Public Class Main1
 
         Catch ex As Exception
             If debug = True Then
-                appLogger.writeDebug("Main1: TimerGeminiReconnect_Tick - EXCEPTION: " & ex.Message, 2)
+                appLogger.writeDebug("Main1: TimerGeminiReconnect_Tick - EXCEPTION: " & ex.Message, LogLevel.Error)
             End If
         End Try
     End Sub
@@ -145,7 +145,7 @@ Partial Public Class Main1
                 Exit Function
             Else
                 If debug = True Then
-                    Main1.appLogger.writeDebug("Main: connectToTCI: openConnection", 0)
+                    Main1.appLogger.writeDebug("Main: connectToTCI: openConnection", LogLevel.Debug)
                 End If
                 ' A link opened here, also after a device switch, is not one the user closed.
                 TCI.connectionClosedByUser = False
@@ -154,7 +154,7 @@ Partial Public Class Main1
 
         Catch ex As Exception
             If debug = True Then
-                Main1.appLogger.writeDebug("Main1: connectToTCIAsync - EXCEPTION: " & ex.Message, 2)
+                Main1.appLogger.writeDebug("Main1: connectToTCIAsync - EXCEPTION: " & ex.Message, LogLevel.Error)
             End If
         End Try
     End Function
@@ -183,13 +183,13 @@ Partial Public Class Main1
                 Exit Sub
             Else
                 If debug = True Then
-                    Main1.appLogger.writeDebug("Main: reconnectTCI: TCI.reconnect", 0)
+                    Main1.appLogger.writeDebug("Main: reconnectTCI: TCI.reconnect", LogLevel.Debug)
                 End If
                 Await TCI.reConnect(addrtouse, porttouse, devicetouse)
             End If
         Catch ex As Exception
             If debug = True Then
-                Main1.appLogger.writeDebug("Main1: reconnectTCI - EXCEPTION: " & ex.Message, 2)
+                Main1.appLogger.writeDebug("Main1: reconnectTCI - EXCEPTION: " & ex.Message, LogLevel.Error)
             End If
         End Try
     End Sub
@@ -197,13 +197,13 @@ Partial Public Class Main1
     Private Async Function connectToTCPIPCat() As Task
         Try
             If debug = True Then
-                Main1.appLogger.writeDebug("Main1: connectToTCPIPCat, calling tcpcat.main", 0)
+                Main1.appLogger.writeDebug("Main1: connectToTCPIPCat, calling tcpcat.main", LogLevel.Debug)
             End If
             ' Any exception from tcpcat.main ends here and is logged.
             Await tcpcat.main(False)
         Catch ex As Exception
             If debug = True Then
-                Main1.appLogger.writeDebug("Main1: connectToTCPIPCat - EXCEPTION: " & ex.Message, 2)
+                Main1.appLogger.writeDebug("Main1: connectToTCPIPCat - EXCEPTION: " & ex.Message, LogLevel.Error)
             End If
         End Try
     End Function

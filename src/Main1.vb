@@ -45,7 +45,7 @@ Partial Public Class Main1
     ''' This clears the per-session state but not Gemini. initApp recreates TCI, Gemini and tcpcat.
     ''' </summary>
     Public Sub ResetVariables()
-        appLogger.writeDebug("Main1: ResetVariables()", 0)
+        appLogger.writeDebug("Main1: ResetVariables()", LogLevel.Debug)
         Me.TCI = Nothing
         InitLevelMeterFinished = False
         ' Setting the WithEvents field to Nothing detaches its handlers. TCI and tcpcat stay
@@ -137,7 +137,7 @@ Partial Public Class Main1
         debug = (GetSetting(appname, "General", "Debug", "") = "1")
         debugconsole = (GetSetting(appname, "General", "DebugConsole", "") = "True")
         appLogger = New Logger(debug, debugconsole) '<---this needs to be done here, other calls get empty if not
-        appLogger.writeDebug("Application started", 1)
+        appLogger.writeDebug("Application started", LogLevel.Info)
         Try
             Try
                 ' Only a single argument is looked at. If it contains "/exit" or "-exit" anywhere,
@@ -146,7 +146,7 @@ Partial Public Class Main1
                 If My.Application.CommandLineArgs.Count = 1 Then
                     Dim str As String = My.Application.CommandLineArgs(0)
                     If InStr(str, "/exit") > 0 Or InStr(str, "-exit") > 0 Then
-                        appLogger.writeDebug("main_load, received argument=" & str & ". we exit application", 0)
+                        appLogger.writeDebug("main_load, received argument=" & str & ". we exit application", LogLevel.Debug)
                         Application.Exit()
                         ' Application.Exit returns to this handler, so Exit Sub is what keeps
                         ' initApp and the rest of Load from running.
@@ -154,7 +154,7 @@ Partial Public Class Main1
                     Else
                         extCmdBuffer = str
                         extCmdBufferTime = Date.Now
-                        appLogger.writeDebug("main_load, received argument=" & str & ". we put it into buffer", 0)
+                        appLogger.writeDebug("main_load, received argument=" & str & ". we put it into buffer", LogLevel.Debug)
                     End If
                 End If
             Catch ex2 As Exception
@@ -166,7 +166,7 @@ Partial Public Class Main1
             disableUpdatesCheck = (GetSetting(appname, "General", "DisableCheckUpdates", "") = "1")
             If Not disableUpdatesCheck Then
                 'check version -------------
-                appLogger.writeDebug("Main1: calling checkVersion", 0)
+                appLogger.writeDebug("Main1: calling checkVersion", LogLevel.Debug)
                 updater.CheckVersionAsync()
             End If
 
@@ -189,7 +189,7 @@ Partial Public Class Main1
     Private Sub StopAllTimers()
         Try
             ' Loop through all fields in the form
-            If (debug) Then appLogger.writeDebug("Main1: StopAllTimers()", 0)
+            If (debug) Then appLogger.writeDebug("Main1: StopAllTimers()", LogLevel.Debug)
             ' Only fields whose declared type is exactly System.Windows.Forms.Timer are found.
             ' Timers of other types or held in locals keep running, and fields that are Nothing
             ' are skipped.
@@ -445,7 +445,7 @@ Partial Public Class Main1
             'set timeout according to users setup
             Gemini.initTimouts()
             commType = GetSetting(appname, "Radio", "Type")
-            If (debug) Then appLogger.writeDebug("Main1: commType from settings=" + commType, 0)
+            If (debug) Then appLogger.writeDebug("Main1: commType from settings=" + commType, LogLevel.Debug)
 
             'set tooltips
             Dim tt1 As New ToolTip() With {
@@ -559,7 +559,7 @@ Partial Public Class Main1
                     mini100.pbNoRadio.Visible = True
                 End If
             Else
-                If (debug) Then appLogger.writeDebug("Main1: commType from settings is empty => open setup" + commType, 0)
+                If (debug) Then appLogger.writeDebug("Main1: commType from settings is empty => open setup" + commType, LogLevel.Debug)
                 Setup.Show()
 
                 Exit Sub
@@ -588,12 +588,12 @@ Partial Public Class Main1
                     UDPIPSendS = GetSetting(appname, "UDPOut", "IP")
                     UDPIPPortS = GetSetting(appname, "UDPOut", "Port")
 
-                    If (debug) Then appLogger.writeDebug("Main1: Send UDP is enabled. Checking IP " & UDPIPSendS & " port " & UDPIPPortS & " now...", 0)
+                    If (debug) Then appLogger.writeDebug("Main1: Send UDP is enabled. Checking IP " & UDPIPSendS & " port " & UDPIPPortS & " now...", LogLevel.Debug)
 
                     ' An invalid IP or port marks the sender inactive before IPAddress.Parse or
                     ' CInt can run on it.
                     If (Not IsIPAddressValid(UDPIPSendS) Or Not isValidPort(UDPIPPortS)) Then
-                        If (debug) Then appLogger.writeDebug("Main1: Send UDP Invalid IP or port! IP=" & UDPIPSendS & " Port=" & UDPIPPortS, 2)
+                        If (debug) Then appLogger.writeDebug("Main1: Send UDP Invalid IP or port! IP=" & UDPIPSendS & " Port=" & UDPIPPortS, LogLevel.Error)
                         lblUDPOutput.ForeColor = Color.Red
                         UDPSendActive = False
                     End If
@@ -604,7 +604,7 @@ Partial Public Class Main1
                         UDPIPSend = System.Net.IPAddress.Parse(UDPIPSendS)
                         UDPPortSend = CInt(UDPIPPortS)
 
-                        If (debug) Then appLogger.writeDebug("Main1: Send UDP active. Try to connect. IP=" & UDPIPSend.ToString() & " Port=" & UDPPortSend.ToString(), 1)
+                        If (debug) Then appLogger.writeDebug("Main1: Send UDP active. Try to connect. IP=" & UDPIPSend.ToString() & " Port=" & UDPPortSend.ToString(), LogLevel.Info)
 
                         UDPSend.connect(UDPIPSend, UDPPortSend)
                     End If
@@ -613,7 +613,7 @@ Partial Public Class Main1
                     UDPSendActive = False
                     lblUDPOutput.ForeColor = Color.Red
                     TimerUDPSendState.Stop()
-                    If (debug) Then appLogger.writeDebug("Main1: Send UDP: EXCEPTION !!! IP=" & UDPIPSendS & " Port=" & UDPIPPortS & " msg=" & ex.Message, 2)
+                    If (debug) Then appLogger.writeDebug("Main1: Send UDP: EXCEPTION !!! IP=" & UDPIPSendS & " Port=" & UDPIPPortS & " msg=" & ex.Message, LogLevel.Error)
                 End Try
 
             Else
@@ -623,13 +623,13 @@ Partial Public Class Main1
             End If
 
 
-            If (debug) Then appLogger.writeDebug("Main1: init Levelmeter", 0)
+            If (debug) Then appLogger.writeDebug("Main1: init Levelmeter", LogLevel.Debug)
 
             initLevelmeter()
 
             'back to init connection to TCI/Gemini with delay
 
-            If (debug) Then appLogger.writeDebug("Main1: starting connect delay timer", 0)
+            If (debug) Then appLogger.writeDebug("Main1: starting connect delay timer", LogLevel.Debug)
 
             ' Connecting to the radio and the amplifier starts from this timer, only after all
             ' settings and controls above are ready.
@@ -694,7 +694,7 @@ Partial Public Class Main1
             End If
 
         Catch ex As Exception
-            If (debug) Then appLogger.writeDebug("Main1: OmniRigEngie_StatusChange - EXCEPTION: " & ex.Message, 2)
+            If (debug) Then appLogger.writeDebug("Main1: OmniRigEngie_StatusChange - EXCEPTION: " & ex.Message, LogLevel.Error)
 
         End Try
 
@@ -710,7 +710,7 @@ Partial Public Class Main1
                 Me.Invoke(New ShowRigParamsDelegate(AddressOf ShowRigParams))
             End If
         Catch ex As Exception
-            If (debug) Then appLogger.writeDebug("Main1: OmniRigEngie_ParamsChange - EXCEPTION: " & ex.Message, 2)
+            If (debug) Then appLogger.writeDebug("Main1: OmniRigEngie_ParamsChange - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
 
     End Sub

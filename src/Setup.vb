@@ -91,7 +91,7 @@ Partial Public Class setup
         Catch ex As Exception
             ' Any exception ends the load here, so controls after the failing step keep their
             ' designer state and the link group boxes are not adjusted.
-            Main1.appLogger.writeDebug("Setup: load - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Setup: load - EXCEPTION: " & ex.Message, LogLevel.Error)
             Return
         End Try
 

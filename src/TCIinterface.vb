@@ -45,12 +45,12 @@ Public Module TCIinterface
                             ' An empty band means the frequency is outside every band, and it
                             ' never triggers a band switch.
                             If myband <> Main1.GeminiBand And myband <> "" Then
-                                Main1.appLogger.writeDebug("TCIInterface: TCI-band (" & myband & ") <>  Gemini-Band (" & Main1.GeminiBand & "). Initiate band-switch", 0)
+                                Main1.appLogger.writeDebug("TCIInterface: TCI-band (" & myband & ") <>  Gemini-Band (" & Main1.GeminiBand & "). Initiate band-switch", LogLevel.Debug)
                                 Main1.switchBand(myband)
                             End If
                             Main1.LblBandRadio.Text = myband
                             Main1.LblFreqFromRadio.Text = strfreq
-                            Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received freq=" & strfreq, 0)
+                            Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received freq=" & strfreq, LogLevel.Debug)
                         End If
                     End If
                 Case "trx"
@@ -61,17 +61,17 @@ Public Module TCIinterface
                         Main1.LabelTXRX.Text = "TX"
                         Main1.LabelTXRX.ForeColor = Color.Red
                         Main1.LblFreqFromRadio.ForeColor = Color.Tomato
-                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received TX=true", 0)
+                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received TX=true", LogLevel.Debug)
                     Else
                         Main1.LabelTXRX.Text = "RX"
                         Main1.LabelTXRX.ForeColor = Color.LimeGreen
                         Main1.LblFreqFromRadio.ForeColor = Color.LawnGreen
-                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received TX=false", 0)
+                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received TX=false", LogLevel.Debug)
                     End If
                 Case "device"
                         Main1.LblRadioname.Text = mysplit(0)
                         Main1.LblRadioInterface.Text = "TCI " & mysplit(0)
-                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received device=" & mysplit(0), 0)
+                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received device=" & mysplit(0), LogLevel.Debug)
                 Case "split_enable"
                     If mysplit(0) <> myvfo Then Exit Select
                     If mysplit(1) Then
@@ -82,19 +82,19 @@ Public Module TCIinterface
                         If lastSplit = "0" Then
                             Main1.TimerTCIQuery.Start()
                             lastSplit = "1"
-                            Main1.appLogger.writeDebug("TCIInterface: parseTCI: SPLIT=1, vfo:0,1; sent. lastSplit=" & lastSplit, 0)
+                            Main1.appLogger.writeDebug("TCIInterface: parseTCI: SPLIT=1, vfo:0,1; sent. lastSplit=" & lastSplit, LogLevel.Debug)
                         End If
-                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received Split=true", 0)
+                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received Split=true", LogLevel.Debug)
                     Else
                         Main1.LblSplit.Visible = False
                         txVFO = "0"
                         If lastSplit = "1" Then
                             Main1.TimerTCIQuery.Start()
                             lastSplit = "0"
-                            Main1.appLogger.writeDebug("TCIInterface: parseTCI: SPLIT=0, vfo:0,0; sent. received lastSplit=" & lastSplit, 0)
+                            Main1.appLogger.writeDebug("TCIInterface: parseTCI: SPLIT=0, vfo:0,0; sent. received lastSplit=" & lastSplit, LogLevel.Debug)
                         End If
 
-                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received Split=false", 0)
+                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received Split=false", LogLevel.Debug)
 
                     End If
                 Case "modulation"
@@ -102,7 +102,7 @@ Public Module TCIinterface
                         If mysplit(0) = myvfo Then
                             Main1.LblMode.Visible = True
                             Main1.LblMode.Text = UCase(mysplit(1))
-                            Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received Mode=" & UCase(mysplit(1)), 0)
+                            Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received Mode=" & UCase(mysplit(1)), LogLevel.Debug)
                         End If
 
             End Select

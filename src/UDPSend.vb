@@ -27,9 +27,9 @@ Module UDPSend
 
             udpClient.Connect(ipaddress, port)
 
-            Main1.appLogger.writeDebug("UDPSend: connect to IP=" & ipaddress.ToString & " Port=" & port.ToString, severityvalue.debug)
+            Main1.appLogger.writeDebug("UDPSend: connect to IP=" & ipaddress.ToString & " Port=" & port.ToString, LogLevel.Debug)
         Catch ex As Exception
-            Main1.appLogger.writeDebug("UDPSend: EXCEPTION connect to IP=" & ipaddress.ToString & " Port=" & port.ToString & "msg=" & ex.Message, severityvalue.err)
+            Main1.appLogger.writeDebug("UDPSend: EXCEPTION connect to IP=" & ipaddress.ToString & " Port=" & port.ToString & "msg=" & ex.Message, LogLevel.Error)
             Main1.UDPSendActive = False
             Main1.lblUDPOutput.ForeColor = Color.Red
             Main1.TimerUDPSendLED.Stop()
@@ -48,7 +48,7 @@ Module UDPSend
             udpClient.Dispose()
             udpClient = Nothing
         Catch ex As Exception
-            Main1.appLogger.writeDebug("UDPSend: disconnect() Exception. ex=" & ex.Message, severityvalue.err)
+            Main1.appLogger.writeDebug("UDPSend: disconnect() Exception. ex=" & ex.Message, LogLevel.Error)
         End Try
 
     End Sub
@@ -67,7 +67,7 @@ Module UDPSend
             ' Only sends that did not throw are counted.
             sendcount = sendcount + 1
         Catch ex As Exception
-            Main1.appLogger.writeDebug("UDPSend: EXCEPTION sendTxt (" & txt & ") msg=" & ex.Message, severityvalue.err)
+            Main1.appLogger.writeDebug("UDPSend: EXCEPTION sendTxt (" & txt & ") msg=" & ex.Message, LogLevel.Error)
             Main1.lblUDPOutput.ForeColor = Color.Red
             Main1.TimerUDPSendLED.Stop()
             Main1.LblUDPLed.BackColor = Color.OliveDrab

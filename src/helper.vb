@@ -65,7 +65,7 @@ Module helper
             Dim player As SoundPlayer = If(file <> "", New SoundPlayer(file), New SoundPlayer(builtin))
             player.Play()
         Catch ex As Exception
-            Main1.appLogger.writeDebug("helper: playSound " & name & " - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("helper: playSound " & name & " - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 

@@ -27,7 +27,7 @@ Public Class mini
 
     Private Sub mini_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
-            Main1.appLogger.writeDebug("Mini: load()", 0)
+            Main1.appLogger.writeDebug("Mini: load()", LogLevel.Debug)
 
             ' set mini to always on top?
             If GetSetting("GeminiMultiControl", "General", "MiniOnTop", "") = "True" Then
@@ -113,7 +113,7 @@ Public Class mini
             If GetSetting("GeminiMultiControl", "General", "MiniExitApp", "") = "True" Then
                 ' no ask "close program?"
                 Main1.Gemini.connectionClosedByUser = True
-                Main1.appLogger.writeDebug("Mini: close Main", 0)
+                Main1.appLogger.writeDebug("Mini: close Main", LogLevel.Debug)
                 Main1.Close()
             Else
                 Main1.Show()
@@ -124,42 +124,42 @@ Public Class mini
     End Sub
 
     Private Sub btnRun_Click(sender As Object, e As EventArgs) Handles btnRun.Click
-        Main1.appLogger.writeDebug("Mini: btnRun clicked", 0)
+        Main1.appLogger.writeDebug("Mini: btnRun clicked", LogLevel.Debug)
         Main1.switchStandby("run")
     End Sub
 
     Private Sub btnStandby_Click(sender As Object, e As EventArgs) Handles btnStandby.Click
-        Main1.appLogger.writeDebug("Mini: btnStandby clicked", 0)
+        Main1.appLogger.writeDebug("Mini: btnStandby clicked", LogLevel.Debug)
         Main1.switchStandby("standby")
     End Sub
 
     Private Sub btnAntA_Click(sender As Object, e As EventArgs) Handles btnAntA.Click
-        Main1.appLogger.writeDebug("Mini: btnAntA clicked", 0)
+        Main1.appLogger.writeDebug("Mini: btnAntA clicked", LogLevel.Debug)
         Main1.switchAntenna("A")
     End Sub
 
     Private Sub btnAntB_Click(sender As Object, e As EventArgs) Handles btnAntB.Click
-        Main1.appLogger.writeDebug("Mini: btnAntB clicked", 0)
+        Main1.appLogger.writeDebug("Mini: btnAntB clicked", LogLevel.Debug)
         Main1.switchAntenna("B")
     End Sub
 
     Private Sub btnAntC_Click(sender As Object, e As EventArgs) Handles btnAntC.Click
-        Main1.appLogger.writeDebug("Mini: btnAntC clicked", 0)
+        Main1.appLogger.writeDebug("Mini: btnAntC clicked", LogLevel.Debug)
         Main1.switchAntenna("C")
     End Sub
 
     Private Sub btnPWRmin_Click(sender As Object, e As EventArgs) Handles btnPWRmin.Click
-        Main1.appLogger.writeDebug("Mini: btnPWRmin clicked", 0)
+        Main1.appLogger.writeDebug("Mini: btnPWRmin clicked", LogLevel.Debug)
         Main1.switchPower("min")
     End Sub
 
     Private Sub btnPWRmedi_Click(sender As Object, e As EventArgs) Handles btnPWRmedi.Click
-        Main1.appLogger.writeDebug("Mini: btnPWRmedi clicked", 0)
+        Main1.appLogger.writeDebug("Mini: btnPWRmedi clicked", LogLevel.Debug)
         Main1.switchPower("med")
     End Sub
 
     Private Sub btnPWRHigh_Click(sender As Object, e As EventArgs) Handles btnPWRHigh.Click
-        Main1.appLogger.writeDebug("Mini: btnPWRHigh clicked", 0)
+        Main1.appLogger.writeDebug("Mini: btnPWRHigh clicked", LogLevel.Debug)
         ' The High button sends "max", not "high".
         Main1.switchPower("max")
     End Sub
@@ -171,7 +171,7 @@ Public Class mini
     Private Sub pbSwitchFullView_mousedown(sender As Object, e As MouseEventArgs) Handles pbSwitchFullView.MouseDown
         If e.Button = MouseButtons.Left Then
             ' switch to full application
-            Main1.appLogger.writeDebug("Mini: switch to full-app", 0)
+            Main1.appLogger.writeDebug("Mini: switch to full-app", LogLevel.Debug)
             Main1.WindowState = FormWindowState.Normal
             Main1.Show() ' only visible once, then set to visible=false!
             Main1.ShowInTaskbar = False
@@ -179,7 +179,7 @@ Public Class mini
             Me.ShowInTaskbar = False
         Else
             ' close the application
-            Main1.appLogger.writeDebug("Mini: Exit Application", 0)
+            Main1.appLogger.writeDebug("Mini: Exit Application", LogLevel.Debug)
             Main1.Gemini.connectionClosedByUser = True
             Main1.Close()
         End If
@@ -190,7 +190,7 @@ Public Class mini
         ' tooltip.
         If e.Button = MouseButtons.Right Then
             ' switch to full application
-            Main1.appLogger.writeDebug("Mini: switch to full-app", 0)
+            Main1.appLogger.writeDebug("Mini: switch to full-app", LogLevel.Debug)
             Main1.WindowState = FormWindowState.Normal
             Main1.ShowInTaskbar = True
             Main1.Show() ' only visible once, then set to visible=false!
@@ -199,7 +199,7 @@ Public Class mini
             Me.ShowInTaskbar = False
         Else
             ' close the application
-            Main1.appLogger.writeDebug("Mini: Exit Application", 0)
+            Main1.appLogger.writeDebug("Mini: Exit Application", LogLevel.Debug)
             ' Set before Main1.Close so the main form can tell that a user-initiated close is in
             ' progress.
             Main1.Gemini.connectionClosedByUser = True
@@ -214,7 +214,7 @@ Public Class mini
     ''' </summary>
     Private Sub mini_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Try
-            Main1.appLogger.writeDebug("Mini: shown()", 0)
+            Main1.appLogger.writeDebug("Mini: shown()", LogLevel.Debug)
 
             btnRun.BackColor = Main1.btnRun.BackColor
             btnRun.Enabled = Main1.btnRun.Enabled
@@ -275,7 +275,7 @@ Public Class mini
             lblBandGemini.Visible = True
             cbBandSelect.Visible = False
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Mini: cbBandSelect.changed - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Mini: cbBandSelect.changed - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -290,7 +290,7 @@ Public Class mini
             cbBandSelect.SelectedItem = lblBandGemini.Text
             AddHandler cbBandSelect.SelectedIndexChanged, AddressOf cbBandSelect_SelectedIndexChanged
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Mini: btnBandSelect - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Mini: btnBandSelect - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -311,7 +311,7 @@ Public Class mini
             LblTXPeak.Visible = False
             pnLevelPeak.Visible = False
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Mini: LblTXPeak.Click - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Mini: LblTXPeak.Click - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -461,7 +461,7 @@ Public Class mini
             ' stays visible so it can be clicked again.
             lblTrip.Visible = False
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Mini: lbTrip click - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Mini: lbTrip click - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 

@@ -22,7 +22,7 @@ Partial Public Class setup
                 gbTCPCat.Enabled = False
             End If
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Setup: rbUseTCI.changed - " & "EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Setup: rbUseTCI.changed - " & "EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
 
     End Sub

@@ -506,7 +506,7 @@ Partial Public Class setup
             End If
 
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Setup: restoreSavedValues - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Setup: restoreSavedValues - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
 
     End Sub

@@ -136,7 +136,7 @@ Public Class tcpcat
     ''' found.
     ''' </summary>
     Private Function parseRadioname(Str)
-        Main1.appLogger.writeDebug("TCPIPCat: parseRadioname input=" & Str, 0)
+        Main1.appLogger.writeDebug("TCPIPCat: parseRadioname input=" & Str, LogLevel.Debug)
         Dim retval As String = ""
         If Str = "" Then
             Return ""
@@ -146,14 +146,14 @@ Public Class tcpcat
                 For Each substring In Str.split(";")
                     If InStr(substring, "ZZZM") > 0 Then
                         retval = substring.replace("ZZZM", "")
-                        Main1.appLogger.writeDebug("TCPIPCat: parseRadioname output=" & retval, 0)
+                        Main1.appLogger.writeDebug("TCPIPCat: parseRadioname output=" & retval, LogLevel.Debug)
                         Return retval.Trim
                     End If
                 Next
             Else
                 If InStr(Str, "ZZZM") > 0 Then
                     retval = Str.Replace("ZZZM", "")
-                    Main1.appLogger.writeDebug("TCPIPCat: parseRadioname output=" & retval, 0)
+                    Main1.appLogger.writeDebug("TCPIPCat: parseRadioname output=" & retval, LogLevel.Debug)
 
                     Return retval.Trim
                 End If
@@ -279,7 +279,7 @@ Public Class tcpcat
         Dim connectResult As Boolean
         Dim myTask As System.Threading.Tasks.Task
 
-        Main1.appLogger.writeDebug("TCPIPCat: connect", 0)
+        Main1.appLogger.writeDebug("TCPIPCat: connect", LogLevel.Debug)
         Main1.drawTCPIPConnIcons(False, "CONNECTING", True)
         Try
 
@@ -296,17 +296,17 @@ Public Class tcpcat
                 'Timeout occured!
                 Debug.WriteLine("connect timeout!")
                 tcpClient1.Close()
-                Main1.appLogger.writeDebug("TCPIPCat: connect: timeout", 2)
+                Main1.appLogger.writeDebug("TCPIPCat: connect: timeout", LogLevel.Error)
                 Return False
             End If
             ' This rethrows a failed connect, such as a refused connection, into the Catch, which
             ' returns False.
             Await myTask
-            Main1.appLogger.writeDebug("TCPIPCat: connect: connection successful", 1)
+            Main1.appLogger.writeDebug("TCPIPCat: connect: connection successful", LogLevel.Info)
             connectResult = True
 
         Catch ex As Exception
-            Main1.appLogger.writeDebug("TCPIPCat: EXCEPTION in connect - " & ex.Message, 2)
+            Main1.appLogger.writeDebug("TCPIPCat: EXCEPTION in connect - " & ex.Message, LogLevel.Error)
             tcpClient1.Close()
             connectResult = False
         End Try
@@ -315,7 +315,7 @@ Public Class tcpcat
     End Function
     Public Async Function main(reconnect As Boolean) As Task
         Dim ipstr, portstr As String
-        Main1.appLogger.writeDebug("TCPIPCat: main", 0)
+        Main1.appLogger.writeDebug("TCPIPCat: main", LogLevel.Debug)
 
         '****** DECLARE VARS ... *********
         ipstr = GetSetting("GeminiMultiControl", "TCPIPCat", "TCPIPCatIP", "")
@@ -326,35 +326,35 @@ Public Class tcpcat
         End If
         ' The port setting must be an integer string, because CType throws for anything else.
         port = CType(portstr, Integer)
-        Main1.appLogger.writeDebug("TCPIPCat: ip=" & ipstr & " port=" & portstr, 0)
+        Main1.appLogger.writeDebug("TCPIPCat: ip=" & ipstr & " port=" & portstr, LogLevel.Debug)
 
         ''' Connect to server using ipaddress and port number
-        Main1.appLogger.writeDebug("TCPIPCat: calling connect. reconnect=" & reconnect, 0)
+        Main1.appLogger.writeDebug("TCPIPCat: calling connect. reconnect=" & reconnect, LogLevel.Debug)
         Dim connectResult As Boolean = Await connect(ipstr, port, reconnect)
         If connectResult Then
-            Main1.appLogger.writeDebug("TCPIPCat: connect returned true", 1)
+            Main1.appLogger.writeDebug("TCPIPCat: connect returned true", LogLevel.Info)
             Main1.TCPIPCommState = True
         Else
-            Main1.appLogger.writeDebug("TCPIPCat: connect returned false", 2)
+            Main1.appLogger.writeDebug("TCPIPCat: connect returned false", LogLevel.Error)
             Main1.TCPIPCommState = False
         End If
         ' On any failed connect, TimerTCPIPAlive is started, and only if it is not already
         ' running.
         If Main1.TCPIPCommState = False Then
             If Main1.TimerTCPIPAlive.Enabled = False Then
-                Main1.appLogger.writeDebug("TCPIPCat: TCPIPCommstate = false, start TimerTCPIPAlive", 0)
+                Main1.appLogger.writeDebug("TCPIPCat: TCPIPCommstate = false, start TimerTCPIPAlive", LogLevel.Debug)
                 Main1.TimerTCPIPAlive.Start()
             End If
             Exit Function
         End If
-        Main1.appLogger.writeDebug("TCPIPCat: getStream", 0)
+        Main1.appLogger.writeDebug("TCPIPCat: getStream", LogLevel.Debug)
         Try
             networkStream1 = tcpClient1.GetStream()
         Catch ex As Exception
             Main1.drawTCPIPConnIcons(False, "CONNECTING", True)
             Main1.TCPIPCommState = False
             If Main1.TimerTCPIPAlive.Enabled = False Then
-                Main1.appLogger.writeDebug("TCPIPCatEXCEPTION in main: " & ex.Message & ". Start TimerTCPIPAlive", 2)
+                Main1.appLogger.writeDebug("TCPIPCatEXCEPTION in main: " & ex.Message & ". Start TimerTCPIPAlive", LogLevel.Error)
                 Main1.TimerTCPIPAlive.Start()
             End If
             Exit Function
@@ -363,28 +363,28 @@ Public Class tcpcat
         ' The stream must be both readable and writable before the connection is shown as
         ' connected and polling starts.
         If networkStream1.CanWrite And networkStream1.CanRead Then
-            Main1.appLogger.writeDebug("TCPIPCat: stream can read and write", 1)
+            Main1.appLogger.writeDebug("TCPIPCat: stream can read and write", LogLevel.Info)
             Main1.drawTCPIPConnIcons(True, "CONNECTED", False)
             Main1.TCPIPCommState = True
             main1.LblFreqFromRadio.ForeColor = Color.LawnGreen
             main1.LblBandRadio.ForeColor = Color.LawnGreen
             If main1.previousTCPIPState = "" Then main1.previousTCPIPState = "1"
             If Main1.TimerTCPIPAlive.Enabled = False Then
-                Main1.appLogger.writeDebug("TCPIPCat: start TimerTCPIPAlive", 0)
+                Main1.appLogger.writeDebug("TCPIPCat: start TimerTCPIPAlive", LogLevel.Debug)
                 Main1.TimerTCPIPAlive.Start()
             End If
-            Main1.appLogger.writeDebug("TCPIPCat: write ZZFA;", 0)
+            Main1.appLogger.writeDebug("TCPIPCat: write ZZFA;", LogLevel.Debug)
             ' The first frequency reply is kept in returndata1. The listener starts 2 s later.
             returndata1 = Await writeTCP(tcpClient1, networkStream1, "ZZFA;", True)
             ' start threat for tcpipcat-supportlistener
-            Main1.appLogger.writeDebug("TCPIPCat: start active listener in 2s", 0)
+            Main1.appLogger.writeDebug("TCPIPCat: start active listener in 2s", LogLevel.Debug)
             Await Task.Delay(2000)
             ' The listener loops until an exception ends it, so main does not complete while
             ' polling runs.
             Await tcpListenerActive()
         Else
             If Not networkStream1.CanRead Then
-                Main1.appLogger.writeDebug("TCPIPCat: stream cannot read. close tcpclient and start TimerTCPIPAlive", 2)
+                Main1.appLogger.writeDebug("TCPIPCat: stream cannot read. close tcpclient and start TimerTCPIPAlive", LogLevel.Error)
                 tcpClient1.Close()
                 Main1.drawTCPIPConnIcons(False, "CONNECTING", True)
                 Main1.TCPIPCommState = False
@@ -392,7 +392,7 @@ Public Class tcpcat
                     Main1.TimerTCPIPAlive.Start()
                 End If
             ElseIf Not networkStream1.CanWrite Then
-                Main1.appLogger.writeDebug("TCPIPCat: stream cannot write. close tcpclient and start TimerTCPIPAlive", 2)
+                Main1.appLogger.writeDebug("TCPIPCat: stream cannot write. close tcpclient and start TimerTCPIPAlive", LogLevel.Error)
                 tcpClient1.Close()
                 Main1.drawTCPIPConnIcons(False, "CONNECTING", True)
                 Main1.TCPIPCommState = False
@@ -413,13 +413,13 @@ Public Class tcpcat
     End Sub
 
     Private Async Function tcpListenerActive() As Task
-        Main1.appLogger.writeDebug("TCPIPCat: active listener started", 0)
+        Main1.appLogger.writeDebug("TCPIPCat: active listener started", LogLevel.Debug)
         Dim activeVFO As String
 
         listenerActive = True
 
         If Main1.TCPIPCommState = False Then
-            Main1.appLogger.writeDebug("TCPIPCat: active listener. tcpipcommstate=false. exit listener", 2)
+            Main1.appLogger.writeDebug("TCPIPCat: active listener. tcpipcommstate=false. exit listener", LogLevel.Error)
             listenerActive = False
             Exit Function
         End If
@@ -455,7 +455,7 @@ Public Class tcpcat
                                 Throw New System.Exception("Error writeTCP")
                             End If
                             If radioname = "" Then
-                                Main1.appLogger.writeDebug("TCPIPCat: active listener. unable to read radioname from cat. radioname in settings is empty. using default", 0)
+                                Main1.appLogger.writeDebug("TCPIPCat: active listener. unable to read radioname from cat. radioname in settings is empty. using default", LogLevel.Debug)
                                 ' If neither the settings nor the radio supply a name, this
                                 ' fallback is used. It is non-empty, so the name lookup is not
                                 ' repeated.
@@ -463,12 +463,12 @@ Public Class tcpcat
                                 Main1.LblRadioname.Text = radioname
                                 Main1.LblRadioInterface.Text = Main1.commType & " " & radioname
                             Else
-                                Main1.appLogger.writeDebug("TCPIPCat: active listener. using radioname from cat", 0)
+                                Main1.appLogger.writeDebug("TCPIPCat: active listener. using radioname from cat", LogLevel.Debug)
                                 Main1.LblRadioname.Text = radioname
                                 Main1.LblRadioInterface.Text = Main1.commType & " " & radioname
                             End If
                         Else
-                            Main1.appLogger.writeDebug("TCPIPCat: active listener. using radioname from setup", 0)
+                            Main1.appLogger.writeDebug("TCPIPCat: active listener. using radioname from setup", LogLevel.Debug)
                             Main1.LblRadioname.Text = radioname
                             Main1.LblRadioInterface.Text = Main1.commType & " " & radioname
                         End If
@@ -502,7 +502,7 @@ Public Class tcpcat
                                 ' exactly on that frequency, no band switch is started even if the
                                 ' bands differ.
                                 If Main1.freqBandOverride <> vfoDouble / 1000 Then
-                                    Main1.appLogger.writeDebug("TCPIPCat: TCPIPCat-band (" & band & ") <> Gemini-Band (" & Main1.GeminiBand & "). Initiate band-switch", 0)
+                                    Main1.appLogger.writeDebug("TCPIPCat: TCPIPCat-band (" & band & ") <> Gemini-Band (" & Main1.GeminiBand & "). Initiate band-switch", LogLevel.Debug)
 
                                     Main1.switchBand(band)
                                 End If
@@ -532,10 +532,10 @@ Public Class tcpcat
             End If
         Catch ex As Exception
             If connectionClosedByUser Then
-                Main1.appLogger.writeDebug("TCPIPCat: active listener stopped. Connection closed by user", 0)
+                Main1.appLogger.writeDebug("TCPIPCat: active listener stopped. Connection closed by user", LogLevel.Debug)
             Else
-                Main1.appLogger.writeDebug("TCPIPCat: Active listener crashed. EXCEPTION " & ex.Message, 2)
-                Main1.appLogger.writeDebug("TCPIPCat: TimerTCPIPAlive takes over", 0)
+                Main1.appLogger.writeDebug("TCPIPCat: Active listener crashed. EXCEPTION " & ex.Message, LogLevel.Error)
+                Main1.appLogger.writeDebug("TCPIPCat: TimerTCPIPAlive takes over", LogLevel.Debug)
             End If
             listenerActive = False
         End Try
@@ -584,7 +584,7 @@ Public Class tcpcat
                     band = helper.getBand(CType(vfoStr, Double))
                     Main1.LblBandRadio.Text = band
                     If band <> Main1.GeminiBand And band <> "" Then
-                        Main1.appLogger.writeDebug("TCPIPCat: TCPIPCat-band (" & band & ") <> Gemini-Band (" & Main1.GeminiBand & "). Initiate band-switch", 0)
+                        Main1.appLogger.writeDebug("TCPIPCat: TCPIPCat-band (" & band & ") <> Gemini-Band (" & Main1.GeminiBand & "). Initiate band-switch", LogLevel.Debug)
                         Main1.switchBand(band)
                     End If
                 End If
@@ -599,7 +599,7 @@ Public Class tcpcat
             ' If NetworkStream is Nothing, this line throws inside the Try, and the caller gets
             ' "ERROR".
             If Not NetworkStream.CanWrite Or Not NetworkStream.CanRead Then
-                Main1.appLogger.writeDebug("TCPIPCat: writeTCP '" & catStr & "'. stream cannot read or write", 2)
+                Main1.appLogger.writeDebug("TCPIPCat: writeTCP '" & catStr & "'. stream cannot read or write", LogLevel.Error)
                 Return "ERROR"
             End If
 
@@ -625,7 +625,7 @@ Public Class tcpcat
             End If
 
         Catch ex As Exception
-            Main1.appLogger.writeDebug("TCPIPCat: writeTCP '" & catStr & "'. EXCEPTION " & ex.Message, 2)
+            Main1.appLogger.writeDebug("TCPIPCat: writeTCP '" & catStr & "'. EXCEPTION " & ex.Message, LogLevel.Error)
             Return "ERROR"
         End Try
 

@@ -23,7 +23,7 @@ Public Class temp
     Private Sub temp_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         DarkModeHelper.UseImmersiveDarkMode(Me.Handle, True)
         'Places this window
-        Main1.appLogger.writeDebug("Temp: Restore position and size", 0)
+        Main1.appLogger.writeDebug("Temp: Restore position and size", LogLevel.Debug)
         Main1.RestorePosition(Me, "GeminiMultiControl")
         ' If numHistory.Value gets changed this form needs to be refreshed
         AddHandler numHistory.KeyDown, AddressOf numHistory_KeyDown
@@ -46,16 +46,16 @@ Public Class temp
             End Try
         End If
         histMinutes = CDbl(numHistory.Value)
-        Main1.appLogger.writeDebug("Temp: Get minutes for temp history: " & histMinutes, 0)
+        Main1.appLogger.writeDebug("Temp: Get minutes for temp history: " & histMinutes, LogLevel.Debug)
         If histMinutes = 1 Then
             LabMinutes.Text = "minute"
         Else
             LabMinutes.Text = "minutes"
         End If
-        Main1.appLogger.writeDebug("Temp: Set X-Axis interfall for  " & histMinutes & " minutes", 0)
+        Main1.appLogger.writeDebug("Temp: Set X-Axis interfall for  " & histMinutes & " minutes", LogLevel.Debug)
         ' Must run before ConfigureChart, which reads xAxisIntervall and histMinutes.
         setXAxisIntervall(histMinutes)
-        Main1.appLogger.writeDebug("Temp: Set time span for " & histMinutes & " minutes", 0)
+        Main1.appLogger.writeDebug("Temp: Set time span for " & histMinutes & " minutes", LogLevel.Debug)
         histMinutesTimespan = TimeSpan.FromMinutes(histMinutes)
         If GetSetting("GeminiMultiControl", "General", "TempOnTop", "") = "1" Then
             Me.TopMost = True
@@ -64,24 +64,24 @@ Public Class temp
             Me.TopMost = False
             OnTopMenuitem.ForeColor = Color.Gainsboro
         End If
-        Main1.appLogger.writeDebug("Temp: Read setting on top: " & Me.TopMost, 0)
+        Main1.appLogger.writeDebug("Temp: Read setting on top: " & Me.TopMost, LogLevel.Debug)
         If GetSetting("GeminiMultiControl", "Amplifier", "TempAutostart", "") = "1" Then
             AutostartMenuItem.ForeColor = Color.LightSkyBlue
-            Main1.appLogger.writeDebug("Temp: Read setting for autostart: true", 0)
+            Main1.appLogger.writeDebug("Temp: Read setting for autostart: true", LogLevel.Debug)
         Else
             AutostartMenuItem.ForeColor = Color.Gainsboro
-            Main1.appLogger.writeDebug("Temp: Read setting for autostart: false", 0)
+            Main1.appLogger.writeDebug("Temp: Read setting for autostart: false", LogLevel.Debug)
         End If
 
         ' Hidden during setup so the half-configured chart is not shown.
         Me.Visible = False
-        Main1.appLogger.writeDebug("Temp: starting read timer", 0)
+        Main1.appLogger.writeDebug("Temp: starting read timer", LogLevel.Debug)
         startTime = DateTime.Now
         ' Windows Forms timers tick on the UI thread, so no tick runs before Load returns and
         ' ConfigureChart has created Series(0).
         TimerGetData.Start()
         TimerHousekeeping.Start()
-        Main1.appLogger.writeDebug("Temp: configure chart ", 0)
+        Main1.appLogger.writeDebug("Temp: configure chart ", LogLevel.Debug)
         ConfigureChart()
         Chart1.Dock = DockStyle.Fill
         Chart1.BackColor = Color.Black
@@ -89,8 +89,8 @@ Public Class temp
         ' Get warning settings for PA Temp
         tempwarninghigh = GetSetting("GeminiMultiControl", "Amplifier", "TempWarnHigh", "")
         tempwarningmed = GetSetting("GeminiMultiControl", "Amplifier", "TempWarnMed", "")
-        Main1.appLogger.writeDebug("Temp: read settings - temp warning high=" & tempwarninghigh, 0)
-        Main1.appLogger.writeDebug("Temp: read settings - temp warning med=" & tempwarningmed, 0)
+        Main1.appLogger.writeDebug("Temp: read settings - temp warning high=" & tempwarninghigh, LogLevel.Debug)
+        Main1.appLogger.writeDebug("Temp: read settings - temp warning med=" & tempwarningmed, LogLevel.Debug)
         ' An empty setting falls back to 65 and 61. Settings and defaults are in Celsius; with
         ' Fahrenheit in use they are converted below, as the chart's readings are.
         If tempwarninghigh = "" Then
@@ -107,9 +107,9 @@ Public Class temp
             tempwarninghighDbl = helper.CelsiusToFahrenheit(tempwarninghighDbl)
             tempwarningmedDbl = helper.CelsiusToFahrenheit(tempwarningmedDbl)
         End If
-        Main1.appLogger.writeDebug("Temp: use settings - temp warning high=" & tempwarninghighDbl, 0)
-        Main1.appLogger.writeDebug("Temp: use settings - temp warning med=" & tempwarningmedDbl, 0)
-        Main1.appLogger.writeDebug("Temp: update chart ", 0)
+        Main1.appLogger.writeDebug("Temp: use settings - temp warning high=" & tempwarninghighDbl, LogLevel.Debug)
+        Main1.appLogger.writeDebug("Temp: use settings - temp warning med=" & tempwarningmedDbl, LogLevel.Debug)
+        Main1.appLogger.writeDebug("Temp: update chart ", LogLevel.Debug)
         lblCurrTemp.Text = "---"
         PositionLabel()
         initOK = True
@@ -118,7 +118,7 @@ Public Class temp
 
     End Sub
     Public Sub ConfigureChart()
-        Main1.appLogger.writeDebug("Temp: configure chart entry ", 0)
+        Main1.appLogger.writeDebug("Temp: configure chart entry ", LogLevel.Debug)
         Chart1.Series.Clear()
 
         ' Create a new chart series
@@ -160,7 +160,7 @@ Public Class temp
         startTimeChart = chartStart
         ' Set Title of chart
         SetTitle()
-        Main1.appLogger.writeDebug("Temp: configure chart finished - ready for business ", 0)
+        Main1.appLogger.writeDebug("Temp: configure chart finished - ready for business ", LogLevel.Debug)
     End Sub
     Private Sub SetTitle()
         ' Clear existing title
@@ -197,7 +197,7 @@ Public Class temp
                 ResetXAxis(startTimeChart)
             End If
         Catch ex As Exception
-            Main1.appLogger.writeDebug("Temp: TimerGetData - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("Temp: TimerGetData - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
     End Sub
 
@@ -253,7 +253,7 @@ Public Class temp
             temperaturesAll.Remove(key)
         Next
         ' Pruning uses histMinutesTimespanAll (121 minutes).
-        Main1.appLogger.writeDebug("Temp: removing old values (older then 120 mins) from temperaturesAll: " & keysToRemove.Count & " Keeping: " & temperaturesAll.Count, 0)
+        Main1.appLogger.writeDebug("Temp: removing old values (older then 120 mins) from temperaturesAll: " & keysToRemove.Count & " Keeping: " & temperaturesAll.Count, LogLevel.Debug)
         'Housekeeping List for smooting code
         Dim ListCount As Double = rawTemperatures.Count
         ' Remove entries older than n but keep at least one entry

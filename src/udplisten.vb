@@ -82,7 +82,7 @@ Module udplisten
                     If band <> Main1.GeminiBand Then
                         ' No switch is asked for when the frequency equals the override value.
                         If Main1.freqBandOverride <> (UDPFreqDouble / 100) Then
-                            Main1.appLogger.writeDebug("UDP: UDP-band (" & band & ") <> Gemini-Band (" & Main1.GeminiBand & "). Initiate band-switch", 0)
+                            Main1.appLogger.writeDebug("UDP: UDP-band (" & band & ") <> Gemini-Band (" & Main1.GeminiBand & "). Initiate band-switch", LogLevel.Debug)
                             Main1.switchBand(band)
                         End If
 
@@ -100,7 +100,7 @@ Module udplisten
                 End If
             End If
         Catch ex As Exception
-            Main1.appLogger.writeDebug("udplisten: ReadUDPXML - EXCEPTION: " & ex.Message, 2)
+            Main1.appLogger.writeDebug("udplisten: ReadUDPXML - EXCEPTION: " & ex.Message, LogLevel.Error)
         End Try
 
     End Sub
