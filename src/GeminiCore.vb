@@ -345,7 +345,7 @@ Public Class GeminiCore
             ' The previous-value locals start empty on every call. The first pass after a connect
             ' therefore logs no changes and starts no peak hold.
             Dim statusOld, bandOld, pwrOld, AntennaOld As String
-            Dim freqPeak, powerlevel As Double
+            Dim powerPeak, powerlevel As Double
             Dim statusNew, Antenna As String
             Dim swrpeak, refpowerdouble, refpowerpeakdouble, tempdouble As Double
             statusOld = ""
@@ -353,8 +353,8 @@ Public Class GeminiCore
             bandOld = ""
             pwrOld = ""
             Dim tempPT As Integer
-            Dim intSWR As Double
-            Dim current, currentpeak, strTemp, PWR, PEAK As String
+            Dim swr As Double
+            Dim current, currentpeak, strTemp, PWR, powerLevelReply As String
             Main1.appLogger.writeDebug("Gemini: Listener started", LogLevel.Info)
             ' Sets en-US culture so that the CDbl and CInt calls below read '.' as the decimal
             ' separator.
@@ -385,8 +385,7 @@ Public Class GeminiCore
                 End If
                 ' Parsing runs off the UI thread. The values used below are read from the shared
                 ' GeminiInterface.gem.
-                Dim PAData As Object = Await Task.Run(Function() GeminiInterface.parseReturndata(returndata, "S"))
-                Dim gemdata As GeminiInterface.geminiData = PAData
+                Await Task.Run(Function() GeminiInterface.parseReturndata(returndata, "S"))
                 'state
                 statusNew = GeminiInterface.gem.state
                 Main1.currentStateAmp = statusNew
@@ -435,30 +434,30 @@ Public Class GeminiCore
                                 mini100.pnLevelPeak.Visible = False
                             End If
                             'reset peak to 0 if switched to TX
-                            freqPeak = 0
+                            powerPeak = 0
                             swrpeak = 1
                         End If
                         If statusNew = "Receive" And statusOld = "Transmit" Then
-                            Main1.LblTXPeak.Text = "Last peak:" + vbLf + CStr(freqPeak) + " W"
+                            Main1.LblTXPeak.Text = "Last peak:" + vbLf + CStr(powerPeak) + " W"
                             Main1.LblTXPeak.Visible = True
                             Main1.LblPeakHold.Visible = False
                             If mini.Visible = True Then
-                                mini.LblTXPeak.Text = "Pk: " + CStr(freqPeak) + " W"
+                                mini.LblTXPeak.Text = "Pk: " + CStr(powerPeak) + " W"
                                 mini.LblTXPeak.Visible = True
                                 mini.LbllPeakHold.Visible = False
                                 mini.pnLevelPeak.Visible = True
                                 ' The peak bar fills the background at 1250 W. Example: 250 px
                                 ' background and a 500 W peak → 100 px.
                                 Dim relPEAK As Double = mini.pnLevelBackgrund.Width / 1250
-                                mini.pnLevelPeak.Width = relPEAK * freqPeak
+                                mini.pnLevelPeak.Width = relPEAK * powerPeak
                             End If
                             If mini100.Visible = True Then
-                                mini100.LblTXPeak.Text = "Pk: " + CStr(freqPeak) + " W"
+                                mini100.LblTXPeak.Text = "Pk: " + CStr(powerPeak) + " W"
                                 mini100.LblTXPeak.Visible = True
                                 mini100.LblPeakHold.Visible = False
                                 mini100.pnLevelPeak.Visible = True
                                 Dim relPEAK As Double = mini100.pnLevelBackground.Width / 1250
-                                mini100.pnLevelPeak.Width = relPEAK * freqPeak
+                                mini100.pnLevelPeak.Width = relPEAK * powerPeak
                             End If
                         End If
                     End If
@@ -482,17 +481,17 @@ Public Class GeminiCore
                 End If
                 GeminiInterface.gem.powerdouble = powerlevel
                 Main1.powerlevel = powerlevel
-                If powerlevel > freqPeak Then freqPeak = powerlevel
+                If powerlevel > powerPeak Then powerPeak = powerlevel
                 Main1.LblPeakHold.Text = CStr(powerlevel) + " W"
-                GeminiInterface.gem.powerpeakdouble = freqPeak
+                GeminiInterface.gem.powerpeakdouble = powerPeak
                 If Main1.InitLevelMeterFinished = True Then helper.drawLevelMeter(powerlevel)
                 ' With no SWR reading the indicator is parked at a fixed position.
                 If GeminiInterface.gem.vswr > 0 Then helper.drawSWRMeter(GeminiInterface.gem.vswr) Else Main1.pbSWRindicator.Left = 136
 
-                intSWR = GeminiInterface.gem.vswr
+                swr = GeminiInterface.gem.vswr
                 ' An SWR of 0 is stored as 1 so consumers never see a ratio below 1.
-                If intSWR = 0 Then GeminiInterface.gem.swr = 1 Else GeminiInterface.gem.swr = intSWR
-                If intSWR > swrpeak Then swrpeak = intSWR
+                If swr = 0 Then GeminiInterface.gem.swr = 1 Else GeminiInterface.gem.swr = swr
+                If swr > swrpeak Then swrpeak = swr
                 GeminiInterface.gem.swrpeak = swrpeak
                 ' Reflected power is only computed when both power and SWR are non-zero. Otherwise
                 ' it is 0.
@@ -583,8 +582,8 @@ Public Class GeminiCore
                 If returndata.IndexOf("P" & vbLf) > -1 Then
                     ' Takes the second line of the reply. Example: "P" LF "PH" → "PH". Any other
                     ' value leaves PWR empty.
-                    PEAK = returndata.Split(vbLf)(1)
-                    Select Case PEAK
+                    powerLevelReply = returndata.Split(vbLf)(1)
+                    Select Case powerLevelReply
                         Case "PH"
                             PWR = "H"
                             Main1.lblPower.Text = "HIGH"

@@ -153,15 +153,13 @@ Partial Public Class Main1
             ' Ticks 1 to 5 toggle the colour: red, normal, red, normal, red. Tick 6 restores the
             ' normal colour and stops, so the form never stays red.
             If TimerFlashHighSWRTicks < 6 Then
-                ' mainBackgroundColor is an untyped field. It must hold a Color, or CType throws
-                ' and the catch below logs it.
-                If BackColor = CType(mainBackgroundColor, Color) Then
+                If BackColor = mainBackgroundColor Then
                     BackColor = Color.Red
                 Else
-                    BackColor = CType(mainBackgroundColor, Color)
+                    BackColor = mainBackgroundColor
                 End If
             Else
-                BackColor = CType(mainBackgroundColor, Color)
+                BackColor = mainBackgroundColor
                 TimerFlashHighSWRTicks = 0
                 TimerFlashHighSWR.Stop()
             End If
@@ -494,10 +492,7 @@ Partial Public Class Main1
                 ' While the timer is active this logs on every third tick, not every tick, to keep
                 ' the log short.
                 If UDPTimerSeconds Mod 3 = 0 Then appLogger.writeDebug("Main1: TimerUDPAlive: active. Ticks=" & UDPTimerSeconds)
-                Dim TimeNow As DateTime
-                TimeNow = Nothing
-                TimeNow = DateTime.Now
-                Dim TimeElapsed As Long = DateDiff(DateInterval.Second, UDPLastReceive, TimeNow)
+                Dim TimeElapsed As Long = DateDiff(DateInterval.Second, UDPLastReceive, DateTime.Now)
                 appLogger.writeDebug("Main1: TimerUDPAlive: last receive=" & UDPLastReceive.ToLocalTime)
 
                 ' A gap of more than 12 seconds since the last UDP packet counts as lost. If

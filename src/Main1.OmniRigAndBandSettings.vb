@@ -73,8 +73,8 @@ Partial Public Class Main1
         If debug = True Then appLogger.writeDebug("Main1: startUDPListener")
 
         ' get settings to start udp
-        Dim S1 = GetSetting(appname, "UDP", "UDPPort", "")
-        Dim S2 = GetSetting(appname, "UDP", "UDPIP", "")
+        Dim portSetting = GetSetting(appname, "UDP", "UDPPort", "")
+        Dim ipSetting = GetSetting(appname, "UDP", "UDPIP", "")
         Me.UDPRadioNr = GetSetting(appname, "UDP", "UDPRadioNr", "")
         ' With no stored radio number, radio 1 is used, and the combo box is set to match before
         ' the ip/port check runs.
@@ -85,20 +85,20 @@ Partial Public Class Main1
 
         ' If either setting is empty, the user is warned and the method returns before any socket
         ' or timer is started.
-        If S2 = "" Or S1 = "" Then
+        If ipSetting = "" Or portSetting = "" Then
             MsgBox("Missing ip/port for UDP. Please check settings!")
             Exit Sub
         End If
 
         ' init listener
-        If debug = True Then appLogger.writeDebug("Main1: startUDPListener IP=" + S2 + " Port=" + S1 + " RadioNr=" + Me.UDPRadioNr)
+        If debug = True Then appLogger.writeDebug("Main1: startUDPListener IP=" + ipSetting + " Port=" + portSetting + " RadioNr=" + Me.UDPRadioNr)
         Try
             ' The port setting is converted from text on assignment. A non-numeric value throws
             ' here, is caught below, and neither the listener nor the alive timer starts.
-            Me.UDPPort = S1
+            Me.UDPPort = portSetting
             ' The address is parsed before the socket is opened, so a malformed address throws
             ' here and no port is bound. The UdpClient below is created from the port alone.
-            Me.UDPIP = IPAddress.Parse(S2)
+            Me.UDPIP = IPAddress.Parse(ipSetting)
             Me.RUDPClient = New UdpClient(Me.UDPPort)
 
             ' run listener
@@ -235,16 +235,16 @@ Partial Public Class Main1
             Me.LblFreqFromRadio.Text = String.Format("{0:0,000.00}", Me.Rig.GetTxFrequency / 1000)
 
             ' set vfo-a band (needed to switch band in K3S if changed via omnirig/software)
-            Dim bpaf = helper.getBand(Me.Rig.GetTxFrequency / 1000)
-            Me.RadioBand = bpaf
+            Dim rigBand = helper.getBand(Me.Rig.GetTxFrequency / 1000)
+            Me.RadioBand = rigBand
 
             ' A band switch starts only when the radio's band differs from the amplifier's band.
             ' This also catches a VFO toggle that lands on another band.
-            If bpaf <> Me.GeminiBand And bpaf <> "" Then
-                If debug = True Then appLogger.writeDebug("Main: OmniRig-Band (" & bpaf & ") <> Gemini-Band (" & Me.GeminiBand & "). Initiate band-switch")              ' ey, we have toggled vfo and band did change!!!
-                switchBand(bpaf)
+            If rigBand <> Me.GeminiBand And rigBand <> "" Then
+                If debug = True Then appLogger.writeDebug("Main: OmniRig-Band (" & rigBand & ") <> Gemini-Band (" & Me.GeminiBand & "). Initiate band-switch")              ' ey, we have toggled vfo and band did change!!!
+                switchBand(rigBand)
             End If
-            Me.LblBandRadio.Text = bpaf
+            Me.LblBandRadio.Text = rigBand
 
         Catch ex As Exception
             If debug = True Then appLogger.writeDebug("Main: ShowRigParams (OmniRig) - EXCEPTION: ", LogLevel.Error)
@@ -356,19 +356,19 @@ Partial Public Class Main1
         If band = "" Then Exit Sub
         ' Unset power fields are Nothing, and CStr turns them into "", so an unconfigured band
         ' makes no change.
-        Dim pwa = CStr(getPowerForBand(band))                                   ' get the power for given band
-        If debug = True Then appLogger.writeDebug("Main1: Power for new band " + band + " is: " + pwa)
+        Dim bandPower = CStr(getPowerForBand(band))                                   ' get the power for given band
+        If debug = True Then appLogger.writeDebug("Main1: Power for new band " + band + " is: " + bandPower)
 
-        If pwa <> "" And pwa <> "none" Then
+        If bandPower <> "" And bandPower <> "none" Then
             ' Matching is case-sensitive: LOW maps to "min", MED to "med" and HIGH to "max". Any
             ' other text is ignored.
-            If pwa = "LOW" Then
+            If bandPower = "LOW" Then
                 If debug = True Then appLogger.writeDebug("Main1: switching Power LOW for new band " + band)
                 switchPower("min")
-            ElseIf pwa = "MED" Then
+            ElseIf bandPower = "MED" Then
                 If debug = True Then appLogger.writeDebug("Main1: switching Power MED for new band " + band)
                 switchPower("med")
-            ElseIf pwa = "HIGH" Then
+            ElseIf bandPower = "HIGH" Then
                 If debug = True Then appLogger.writeDebug("Main1: switching Power HIGH for new band " + band)
                 switchPower("max")
             End If
@@ -378,17 +378,17 @@ Partial Public Class Main1
     ' Restore state when changing band
     Public Sub switchBandState(band As String)
         If band = "" Then Exit Sub
-        Dim bsta = CStr(getStateForBand(band))                                  ' get the state for given band
-        If debug = True Then appLogger.writeDebug("Main1: State for new band " + band + " is: " + bsta)
+        Dim bandState = CStr(getStateForBand(band))                                  ' get the state for given band
+        If debug = True Then appLogger.writeDebug("Main1: State for new band " + band + " is: " + bandState)
 
         ' An empty value or "none" means the band has no stored state. Any value other than
         ' "Standby" or "Receive" does nothing and leaves the flag as it was.
-        If bsta <> "" And bsta <> "none" Then
-            If bsta = "Standby" Then
+        If bandState <> "" And bandState <> "none" Then
+            If bandState = "Standby" Then
                 If debug = True Then appLogger.writeDebug("Main1: switching State Standby for new band " + band)
                 Me.stateSwitchedFromSettings = True
                 switchStandby("standby")
-            ElseIf bsta = "Receive" Then
+            ElseIf bandState = "Receive" Then
                 If debug = True Then appLogger.writeDebug("Main1: switching State Receive for new band " + band)
                 Me.stateSwitchedFromSettings = True
                 switchStandby("receive")

@@ -168,14 +168,14 @@ Partial Public Class Main1
             End If
             'Port Config
             Dim addrtouse As String, porttouse As String
-            Dim devicetouse As String
+            Dim radiotouse As String
             ' The keys of the device in use, as connectToTCI picks them (TCI1 for any other).
             Dim dev As String = If(usedTCIDevice = "TCI2", "Dev2", If(usedTCIDevice = "TCI3", "Dev3", ""))
             addrtouse = GetSetting(appname, "TCI", "TCIaddress" & dev, "")
             porttouse = GetSetting(appname, "TCI", "TCIport" & dev, "")
-            devicetouse = GetSetting(appname, "TCI", "TCIRadio", "")
+            radiotouse = GetSetting(appname, "TCI", "TCIRadio", "")
             ' With no stored radio number, radio "1" is used.
-            If devicetouse = "" Then devicetouse = "1"
+            If radiotouse = "" Then radiotouse = "1"
 
 
             If addrtouse = "" Or porttouse = "" Then
@@ -185,7 +185,7 @@ Partial Public Class Main1
                 If debug = True Then
                     Main1.appLogger.writeDebug("Main: reconnectTCI: TCI.reconnect", LogLevel.Debug)
                 End If
-                Await TCI.reConnect(addrtouse, porttouse, devicetouse)
+                Await TCI.reConnect(addrtouse, porttouse, radiotouse)
             End If
         Catch ex As Exception
             If debug = True Then

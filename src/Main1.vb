@@ -296,10 +296,6 @@ Partial Public Class Main1
                 pbAlarmGeminiOn.Visible = False
             End If
 
-            Dim geminiaA As String = GetSetting(appname, "Amplifier", "GeminiAntA")
-            Dim geminiaB As String = GetSetting(appname, "Amplifier", "GeminiAntB")
-            Dim geminiaC As String = GetSetting(appname, "Amplifier", "GeminiAntC")
-
             pbLevelmeter.Width = 0
 
             Dim freqFont As String = GetSetting(appname, "General", "FreqFontSize")
@@ -448,27 +444,27 @@ Partial Public Class Main1
             If (debug) Then appLogger.writeDebug("Main1: commType from settings=" + commType, LogLevel.Debug)
 
             'set tooltips
-            Dim tt1 As New ToolTip() With {
+            Dim ttPeakTemp As New ToolTip() With {
     .ShowAlways = True
 }
-            tt1.SetToolTip(LblPeakTemp, "Click, to reset peak temp")
+            ttPeakTemp.SetToolTip(LblPeakTemp, "Click, to reset peak temp")
 
-            Dim ttAlarmGeminiOff As New ToolTip() With {
+            Dim ttGemConnected As New ToolTip() With {
     .ShowAlways = True
 }
-            ttAlarmGeminiOff.SetToolTip(pbGemConnected, "Click, to disconnect Gemini-PA")
+            ttGemConnected.SetToolTip(pbGemConnected, "Click, to disconnect Gemini-PA")
 
 
-            Dim ttAlarmGeminiOn As New ToolTip() With {
+            Dim ttGemDisconnected As New ToolTip() With {
     .ShowAlways = True
 }
-            ttAlarmGeminiOn.SetToolTip(pbGemDisconnected, "Click, to connect Gemini-PA")
+            ttGemDisconnected.SetToolTip(pbGemDisconnected, "Click, to connect Gemini-PA")
 
-            Dim ttRadioC As New ToolTip() With {
+            Dim ttRadioConnected As New ToolTip() With {
     .ShowAlways = True
 }
 
-            Dim ttRadioD As New ToolTip() With {
+            Dim ttRadioDisconnected As New ToolTip() With {
     .ShowAlways = True
 }
 
@@ -478,10 +474,10 @@ Partial Public Class Main1
 }
             ttAlarmGemini.SetToolTip(pbAlarmGeminiOn, "Auditable alarm is on. Click to turn off.")
 
-            Dim ttAlarmGeminiOff1 As New ToolTip() With {
+            Dim ttAlarmGeminiOff As New ToolTip() With {
     .ShowAlways = True
 }
-            ttAlarmGeminiOff1.SetToolTip(pbAlarmGeminiOff, "Auditable alarm is off. Click to turn on.")
+            ttAlarmGeminiOff.SetToolTip(pbAlarmGeminiOff, "Auditable alarm is off. Click to turn on.")
 
             Dim ttAlarmRadio As New ToolTip() With {
     .ShowAlways = True
@@ -499,7 +495,6 @@ Partial Public Class Main1
     .ShowAlways = True
 }
             ttPeakclick.SetToolTip(LblTXPeak, "Click to clear")
-            Dim tt9 As New ToolTip
 
             cbSelectUDPRadio.Visible = False
 
@@ -509,8 +504,8 @@ Partial Public Class Main1
             If (commType = "OmniRig") Then
                 'OmniRig
 
-                ttRadioC.SetToolTip(pbRadioConnected, "Click, to open OmniRig-Dialog")
-                ttRadioD.SetToolTip(pbRadioDisconnected, "Click, to open OmniRig-Dialog")
+                ttRadioConnected.SetToolTip(pbRadioConnected, "Click, to open OmniRig-Dialog")
+                ttRadioDisconnected.SetToolTip(pbRadioDisconnected, "Click, to open OmniRig-Dialog")
                 LblRadioInterface.Text = "OmniRig"
                 'get our rig nr. from registry. If cell is empty, use Rig1
                 Dim tmpRig As String = GetSetting(appname, "Omnirig", "RigNr")
@@ -523,8 +518,8 @@ Partial Public Class Main1
                 End If
 
             ElseIf (commType = "TCI") Then
-                ttRadioC.SetToolTip(pbRadioConnected, "Click, to disconnect TCI")
-                ttRadioD.SetToolTip(pbRadioDisconnected, "Click, to connect to TCI")
+                ttRadioConnected.SetToolTip(pbRadioConnected, "Click, to disconnect TCI")
+                ttRadioDisconnected.SetToolTip(pbRadioDisconnected, "Click, to connect to TCI")
                 LblRadioInterface.Text = "TCI"
                 usedTCIDevice = "TCI1"  'default, check TCI code when connected and switch device if necxessary
                 LblRadioInterface.Cursor = Cursors.Hand
@@ -538,15 +533,15 @@ Partial Public Class Main1
                 cbSelectUDPRadio.Visible = True
 
             ElseIf (commType = "TCPIPCat") Then
-                ttRadioC.SetToolTip(pbRadioConnected, "Click, to disconnect TCPIPCat")
-                ttRadioD.SetToolTip(pbRadioDisconnected, "Click, to connect to TCPIPCat")
+                ttRadioConnected.SetToolTip(pbRadioConnected, "Click, to disconnect TCPIPCat")
+                ttRadioDisconnected.SetToolTip(pbRadioDisconnected, "Click, to connect to TCPIPCat")
                 'TCPIP-Cat (only tested for BBox Winkeyer3, 4 and Rigblaster PRO43D interface yet) at 19200bps 
                 LblRadioInterface.Text = "TCPIP-Cat"
                 drawTCPIPConnIcons(False, "CONNECTING", True)
 
             ElseIf (commType = "None") Then
-                ttRadioC.SetToolTip(pbRadioConnected, "No radio selected")
-                ttRadioD.SetToolTip(pbRadioDisconnected, "No radio selected")
+                ttRadioConnected.SetToolTip(pbRadioConnected, "No radio selected")
+                ttRadioDisconnected.SetToolTip(pbRadioDisconnected, "No radio selected")
                 LblRadioInterface.Text = "NONE"
                 LblFreqFromRadio.Text = "n/a"
                 LblFreqFromRadio.ForeColor = Color.DarkGreen

@@ -187,10 +187,10 @@ Public Class TCICore
                     Dim listening As Task = StartListen(radionr)
 
                     'I'm passing this because both sub receiver should be on at same time
-                    Dim splitvar = If(radionr = "1" OrElse radionr = "", "0", "1")
-                    sendTci("SPLIT_ENABLE:" + splitvar + ";")
-                    sendTci("VFO:" + splitvar + ",0;")
-                    sendTci("VFO:" + splitvar + ",1;")
+                    Dim receiver = If(radionr = "1" OrElse radionr = "", "0", "1")
+                    sendTci("SPLIT_ENABLE:" + receiver + ";")
+                    sendTci("VFO:" + receiver + ",0;")
+                    sendTci("VFO:" + receiver + ",1;")
                     Await listening
 
                 Else

@@ -211,14 +211,14 @@ Public Class tcpcat
         ' NUL characters from the stream are removed before splitting on ";".
         returndata = returndata.Replace(Convert.ToChar(0), "")
         Dim len As Integer = parseStr.Length ' get position for parser
-        Dim averageData() As String = returndata.Split(";") ' split returndata
+        Dim pieces() As String = returndata.Split(";") ' split returndata
         Dim retVal As String
-        'loop through averageData
-        For Each av As String In averageData
-            av = av.Replace(Chr(Keys.LineFeed), "") ' extract linefeed
-            av = av.Replace(";", "") ' extract Semicolon
-            If av.IndexOf(parseStr) > -1 Then ' check if parseStr is found
-                retVal = av.Substring(len, parseLength) ' get value and return it
+        'loop through pieces
+        For Each piece As String In pieces
+            piece = piece.Replace(Chr(Keys.LineFeed), "") ' extract linefeed
+            piece = piece.Replace(";", "") ' extract Semicolon
+            If piece.IndexOf(parseStr) > -1 Then ' check if parseStr is found
+                retVal = piece.Substring(len, parseLength) ' get value and return it
                 Return retVal
             End If
         Next
@@ -432,7 +432,7 @@ Public Class tcpcat
             Dim resultStr As String
 
             If tcpClient1.Connected Then
-                Dim receiveBuffer2 As New ArraySegment(Of Byte)(New Byte(1023) {})
+                Dim receiveBuffer As New ArraySegment(Of Byte)(New Byte(1023) {})
                 Do
                     myTask = Task.Delay(20)
                     Await myTask
@@ -511,12 +511,12 @@ Public Class tcpcat
                         End If
                     End If
 
-                    Dim modeStr2 As String
+                    Dim modeStr As String
                     ' lblMode
-                    modeStr2 = parseMode(resultStr)
-                    If modeStr2 <> "" Then
+                    modeStr = parseMode(resultStr)
+                    If modeStr <> "" Then
                         If Not Main1.LblMode.Visible Then Main1.LblMode.Visible = True
-                        Main1.LblMode.Text = modeStr2
+                        Main1.LblMode.Text = modeStr
                     End If
 
                     ' get active vfo

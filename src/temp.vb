@@ -33,14 +33,14 @@ Public Class temp
         ' allowed value can be refilled from temperaturesAll.
         histMinutesTimespanAll = TimeSpan.FromMinutes(121)
         ' Read history minutes from the settings
-        Dim setnumbtempstring As String = GetSetting("GeminiMultiControl", "Amplifier", "TempHistoryMinutes", "")
-        If setnumbtempstring = "" Or setnumbtempstring = "0" Then
+        Dim historySetting As String = GetSetting("GeminiMultiControl", "Amplifier", "TempHistoryMinutes", "")
+        If historySetting = "" Or historySetting = "0" Then
             numHistory.Value = 10
         Else
             Try
                 ' A value outside 1–120 makes NumericUpDown throw, and the same Catch falls back
                 ' to 10.
-                numHistory.Value = CDbl(setnumbtempstring)
+                numHistory.Value = CDbl(historySetting)
             Catch ex As Exception
                 numHistory.Value = 10
             End Try
@@ -204,11 +204,11 @@ Public Class temp
     Public Sub AddTemperatureData(currentTemperature As Double)
         Dim currentTime As DateTime = DateTime.Now
         ' Cutoff is now minus the selected span, not two minutes.
-        Dim twoMinutesLater As DateTime = currentTime.Subtract(histMinutesTimespan)
+        Dim cutoff As DateTime = currentTime.Subtract(histMinutesTimespan)
         Dim keysToRemove As New List(Of DateTime)()
         ' Remove older entries
         For Each timestamp In temperatures.Keys
-            If timestamp < twoMinutesLater Then
+            If timestamp < cutoff Then
                 keysToRemove.Add(timestamp)
             End If
         Next
@@ -241,11 +241,11 @@ Public Class temp
     End Sub
     Private Sub removeOldEntriesAll()
         Dim currentTime As DateTime = DateTime.Now
-        Dim twoMinutesLater As DateTime = currentTime.Subtract(histMinutesTimespanAll)
+        Dim cutoff As DateTime = currentTime.Subtract(histMinutesTimespanAll)
         Dim keysToRemove As New List(Of DateTime)()
         ' Remove older entries
         For Each timestamp In temperaturesAll.Keys
-            If timestamp < twoMinutesLater Then
+            If timestamp < cutoff Then
                 keysToRemove.Add(timestamp)
             End If
         Next
