@@ -10,7 +10,7 @@ Public Module TCIinterface
     Public txVFO As String = "0"
 
     Public Sub parseTCI(txt As String, radionr As String)
-        Dim myvfo As String
+        Dim myrx As String
         Dim myargs(1) As String
         Dim mysplit() As String
         Dim index As String
@@ -20,7 +20,7 @@ Public Module TCIinterface
 
         ' A radio number of "1" or an empty one maps to receiver 0. Any other value maps to
         ' receiver 1.
-        If radionr = "1" Or radionr = "" Then myvfo = "0" Else myvfo = "1"
+        If radionr = "1" Or radionr = "" Then myrx = "0" Else myrx = "1"
 
 
         ' Trailing semicolons are removed so the last argument does not carry the terminator.
@@ -36,7 +36,7 @@ Public Module TCIinterface
                     If mysplit.Length = 3 Then
                         ' Frequency is accepted only for this receiver and only for the transmit
                         ' VFO, so the amplifier band follows VFO B while split is on.
-                        If mysplit(0) = myvfo And mysplit(1) = txVFO Then   '* 0 -> A, 1 -> B
+                        If mysplit(0) = myrx And mysplit(1) = txVFO Then   '* 0 -> A, 1 -> B
                             ' For example, 14074000 Hz becomes 14074 kHz.
                             Dim freq As Double = CDbl(mysplit(2)) / 1000 ' convert Hz to kHz
                             Dim strfreq As String = FormatNumber(freq, 2)
@@ -50,30 +50,30 @@ Public Module TCIinterface
                             End If
                             Main1.LblBandRadio.Text = myband
                             Main1.LblFreqFromRadio.Text = strfreq
-                            Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received freq=" & strfreq, LogLevel.Debug)
+                            Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myrx & " and VFO=" & txVFO & " received freq=" & strfreq, LogLevel.Debug)
                         End If
                     End If
                 Case "trx"
-                    If mysplit(0) <> myvfo Then Exit Select
+                    If mysplit(0) <> myrx Then Exit Select
                     ' The second field is cast from text to Boolean, so a missing field or a value
                     ' other than true/false throws here.
                     If mysplit(1) Then
                         Main1.LabelTXRX.Text = "TX"
                         Main1.LabelTXRX.ForeColor = Color.Red
                         Main1.LblFreqFromRadio.ForeColor = Color.Tomato
-                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received TX=true", LogLevel.Debug)
+                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myrx & " and VFO=" & txVFO & " received TX=true", LogLevel.Debug)
                     Else
                         Main1.LabelTXRX.Text = "RX"
                         Main1.LabelTXRX.ForeColor = Color.LimeGreen
                         Main1.LblFreqFromRadio.ForeColor = Color.LawnGreen
-                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received TX=false", LogLevel.Debug)
+                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myrx & " and VFO=" & txVFO & " received TX=false", LogLevel.Debug)
                     End If
                 Case "device"
                         Main1.LblRadioname.Text = mysplit(0)
                         Main1.LblRadioInterface.Text = "TCI " & mysplit(0)
-                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received device=" & mysplit(0), LogLevel.Debug)
+                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myrx & " and VFO=" & txVFO & " received device=" & mysplit(0), LogLevel.Debug)
                 Case "split_enable"
-                    If mysplit(0) <> myvfo Then Exit Select
+                    If mysplit(0) <> myrx Then Exit Select
                     If mysplit(1) Then
                         Main1.LblSplit.Visible = True
                         txVFO = "1"
@@ -84,7 +84,7 @@ Public Module TCIinterface
                             lastSplit = "1"
                             Main1.appLogger.writeDebug("TCIInterface: parseTCI: SPLIT=1, vfo:0,1; sent. lastSplit=" & lastSplit, LogLevel.Debug)
                         End If
-                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received Split=true", LogLevel.Debug)
+                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myrx & " and VFO=" & txVFO & " received Split=true", LogLevel.Debug)
                     Else
                         Main1.LblSplit.Visible = False
                         txVFO = "0"
@@ -94,15 +94,15 @@ Public Module TCIinterface
                             Main1.appLogger.writeDebug("TCIInterface: parseTCI: SPLIT=0, vfo:0,0; sent. received lastSplit=" & lastSplit, LogLevel.Debug)
                         End If
 
-                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received Split=false", LogLevel.Debug)
+                        Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myrx & " and VFO=" & txVFO & " received Split=false", LogLevel.Debug)
 
                     End If
                 Case "modulation"
                         ' The mode is shown for this receiver whichever VFO it belongs to.
-                        If mysplit(0) = myvfo Then
+                        If mysplit(0) = myrx Then
                             Main1.LblMode.Visible = True
                             Main1.LblMode.Text = UCase(mysplit(1))
-                            Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myvfo & " and VFO=" & txVFO & " received Mode=" & UCase(mysplit(1)), LogLevel.Debug)
+                            Main1.appLogger.writeDebug("TCIInterface: parseTCI: VFO. Listen for Rig=" & myrx & " and VFO=" & txVFO & " received Mode=" & UCase(mysplit(1)), LogLevel.Debug)
                         End If
 
             End Select

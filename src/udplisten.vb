@@ -56,7 +56,6 @@ Module udplisten
             If UDPFreq <> "" Then
                 ' Any non-empty frequency refreshes the receive time, even when it has not
                 ' changed.
-                Main1.UDPLastReceive = Nothing
                 Main1.UDPLastReceive = DateTime.Now
                 Main1.LblConnState.Text = "LISTENING"
                 Main1.LblConnState.ForeColor = Color.LimeGreen
