@@ -11,7 +11,7 @@ Namespace My
                 ' Only the second launch's first argument is forwarded; others are ignored, and an
                 ' empty command line does nothing.
                 If e.CommandLine.Count > 0 Then
-                    arg = e.CommandLine(0).ToString()
+                    arg = e.CommandLine(0)
                     GeminiTCI.Main1.appLogger.writeDebug("ApplicationEvents: received argument for running process=" & arg & ". Calling processArguments", LogLevel.Debug)
                     My.Forms.Main1.extCmdBufferTime = DateTime.Now
                     CType(MainForm, GeminiTCI.Main1).processArguments(arg)
